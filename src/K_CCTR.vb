@@ -41,7 +41,7 @@ Friend Class K_CCTR
 		
 		Init_Convert()
 		
-		If K_USER.HelpLang = hLang.German Then
+		If K_USER.HelpLang = cGerm Then
 			ToolTip1.SetToolTip(cmdCalculate, " Berechnen  (Eingabe-Taste) ")
 		End If
 		
@@ -465,7 +465,7 @@ Friend Class K_CCTR
 	
     Private Sub MnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuHelp.Click
 		' German help language opens one document, and every other language opens the other.
-		If K_USER.HelpLang = hLang.German Then _
+		If K_USER.HelpLang = cGerm Then _
 			K_SUBS.GetHelp("B000_070.pdf") _
 		Else _
 			K_SUBS.GetHelp("B000_071.pdf")

@@ -1150,7 +1150,7 @@ Module K_FILE
             With K_MAIN.SaveFileDialog
                 ' New Prjfile
                 .Title = "New TELTEFEN-file"
-                If K_USER.Vessel = cVessel.p20l Then
+                If K_USER.Vessel = V20L Then
                     .DefaultExt = "K20"
                     .Filter = "20-l-apparatus  (*.K20)|*.K20"
                 Else
@@ -1201,7 +1201,7 @@ Module K_FILE
                 If Kglobal.is_upgrade Then
                     .DefaultExt = "*"
                     .FilterIndex = 3
-                ElseIf Kequipm.Vessel = cVessel.p1m3 Then
+                ElseIf Kequipm.Vessel = V1m3 Then
                     .DefaultExt = "1m3"
                     .FilterIndex = 2
                 Else
@@ -1289,7 +1289,7 @@ Module K_FILE
                 .Title = "Save TELTEFEN-file"
                 .InitialDirectory = DefPath
                 .FileName = DefFile
-                If Kequipm.Vessel = cVessel.p1m3 Then
+                If Kequipm.Vessel = V1m3 Then
                     .DefaultExt = "1m3"
                     .Filter = "1m3 - vessel  (*.1m3)|*.1m3"
                 Else
@@ -1418,9 +1418,9 @@ Module K_FILE
                             ' Imported and locked sources are logged with auLeditBackup and
                             ' ordinary saves with auFileBackup. Neither entry is written to disk
                             ' yet.
-                            Call Write_AuditEvent(AudTypes.aueDb, AudEDb.auLeditBackup, 0, 0, 0, False)
+                            Call Write_AuditEvent(atyUserCmd, acoImport, 0, 0, 0, False)
                         Else '(OPEN,SAVE,SAVE AS...)
-                            Call Write_AuditEvent(AudTypes.aueDb, AudEDb.auFileBackup, 0, 0, 0, False)
+                            Call Write_AuditEvent(atyUserCmd, acoFileSaved, 0, 0, 0, False)
                         End If
 
                         ' Writes the global record, users, info texts and procedures plus the
@@ -1775,7 +1775,7 @@ Module K_FILE
                 ' An unlocked file whose vessel differs from the configured vessel becomes locked
                 ' whenever K_COMM is not in the disconnected state.
                 If Not Kglobal.locked And Kequipm.Vessel <> K_USER.Vessel Then
-                    If K_COMM.commState <> enumCommState.disconnected Then
+                    If K_COMM.commState <> K_COMM.simulated Then
                         Kglobal.locked = True
                     End If
                 End If
@@ -2101,8 +2101,8 @@ Module K_FILE
             Audit(newindex).disp = 255
             Audit(newindex).value_1 = 0
             Audit(newindex).value_2 = 0
-            Audit(newindex).audit_type = AudTypes.aueStat
-            Audit(newindex).audit_code = AudEStat.auLimit
+            Audit(newindex).audit_type = atySystem
+            Audit(newindex).audit_code = acoAuditEnd
         Else
             Audit(newindex).disp = auDisp
             Audit(newindex).value_1 = auValue_1
@@ -2178,7 +2178,7 @@ Module K_FILE
         Dim new_char As Integer
         Dim myDatum As String
         Dim myDot As String
-        If myVessel = cVessel.p1m3 Then
+        If myVessel = V1m3 Then
             myDot = ".1m3"
         Else
             myDot = ".K20"
@@ -2913,7 +2913,7 @@ Module K_FILE
         Else
             ProcDef(0, 1).Name = "Dust:  Pmax, Kmax"
         End If
-        ProcDef(0, 1).Ptype = cPtype.pDust_Pmax_Kmax
+        ProcDef(0, 1).Ptype = Proc_Dust_PmaxKmax
         ProcDef(0, 1).tvSet = 60
         ProcDef(0, 1).IE = 10000
         ProcDef(0, 1).IgnSource = 1
@@ -2942,7 +2942,7 @@ Module K_FILE
         Else
             ProcDef(0, 2).Name = "Dust:  LEL"
         End If
-        ProcDef(0, 2).Ptype = cPtype.pDust_LEL
+        ProcDef(0, 2).Ptype = Proc_Dust_LEL
         ProcDef(0, 2).tvSet = 60
         ProcDef(0, 2).IE = 2000
         ProcDef(0, 2).IgnSource = 1
@@ -2970,7 +2970,7 @@ Module K_FILE
             ProcDef(0, 3).Name = "Dust:  LOC"
             ProcDef(0, 3).Inertgas = "Nitrogen"
         End If
-        ProcDef(0, 3).Ptype = cPtype.pDust_SGK
+        ProcDef(0, 3).Ptype = Proc_Dust_LOC
         ProcDef(0, 3).tvSet = 60
         ProcDef(0, 3).IE = 2000
         ProcDef(0, 3).IgnSource = 1
@@ -2996,7 +2996,7 @@ Module K_FILE
         Else
             ProcDef(0, 4).Name = "Dust:  Explosibility"
         End If
-        ProcDef(0, 4).Ptype = cPtype.pDust_Pmax_Kmax
+        ProcDef(0, 4).Ptype = Proc_Dust_PmaxKmax
         ProcDef(0, 4).tvSet = 60
         ProcDef(0, 4).IE = 2000
         ProcDef(0, 4).IgnSource = 1
@@ -3024,7 +3024,7 @@ Module K_FILE
         Else
             ProcDef(0, 5).Name = "Gas:  Pmax, Kmax, LEL"
         End If
-        ProcDef(0, 5).Ptype = cPtype.pGas_Pmax_Kmax_LEL
+        ProcDef(0, 5).Ptype = Proc_Gas_PmaxKmax_LEL
         ProcDef(0, 5).tvSet = 0
         ProcDef(0, 5).IE = 10
         ProcDef(0, 5).IgnSource = 3
@@ -3055,7 +3055,7 @@ Module K_FILE
             ProcDef(0, 6).Name = "Gas:  LOC"
             ProcDef(0, 6).Inertgas = "Nitrogen"
         End If
-        ProcDef(0, 6).Ptype = cPtype.pGas_SGK
+        ProcDef(0, 6).Ptype = Proc_Gas_LOC
         ProcDef(0, 6).tvSet = 0
         ProcDef(0, 6).IE = 10
         ProcDef(0, 6).IgnSource = 3
@@ -3081,7 +3081,7 @@ Module K_FILE
         Else
             ProcDef(0, 7).Name = "Hybrid:  Pmax, Kmax"
         End If
-        ProcDef(0, 7).Ptype = cPtype.pHybrid_Pmax_Kmax
+        ProcDef(0, 7).Ptype = Proc_Hybrid_PmaxKmax
         ProcDef(0, 7).tvSet = 60
         ProcDef(0, 7).IE = 10000
         ProcDef(0, 7).IgnSource = 1
@@ -3177,7 +3177,7 @@ Module K_FILE
             ProcDef(1, 1).Name = "Dust:  LOC"
             ProcDef(1, 1).Inertgas = "Nitrogen"
         End If
-        ProcDef(1, 1).Ptype = cPtype.pDust_SGK
+        ProcDef(1, 1).Ptype = Proc_Dust_LOC
         ProcDef(1, 1).tvSet = CType(600, Single)
         ProcDef(1, 1).IE = 10000
         ProcDef(1, 1).IgnSource = 1
@@ -3231,7 +3231,7 @@ Module K_FILE
             ProcDef(1, 3).Name = "Gas:  LOC"
             ProcDef(1, 3).Inertgas = "Nitrogen"
         End If
-        ProcDef(1, 3).Ptype = cPtype.pGas_SGK
+        ProcDef(1, 3).Ptype = Proc_Gas_LOC
         ProcDef(1, 3).tvSet = 0
         ProcDef(1, 3).IE = 250
         ProcDef(1, 3).IgnSource = 1
@@ -3257,7 +3257,7 @@ Module K_FILE
         Else
             ProcDef(1, 4).Name = "Hybrid mixture:  Pmax, Kmax"
         End If
-        ProcDef(1, 4).Ptype = cPtype.pHybrid_Pmax_Kmax
+        ProcDef(1, 4).Ptype = Proc_Hybrid_PmaxKmax
         ProcDef(1, 4).tvSet = 600
         ProcDef(1, 4).IE = 10000
         ProcDef(1, 4).IgnSource = 1
@@ -3633,7 +3633,7 @@ Module K_FILE
         Dim [myBase] As String = ""
         Dim n As Integer = oldname.Length
 
-        If myVessel = cVessel.p20l Then
+        If myVessel = V20L Then
             myDot = "_i" & ix & ".K20"
             [myBase] = "K20"
         Else

@@ -211,7 +211,7 @@ Partial Friend Class K_MAIN
         sbp_User.Text = "  " & myUser.username & "  "
         sbp_Level.Text = "  " & GetAuthorizationName(myUser.power) & "  "
         ' Without a user level the status bar shows file mode instead of the interface name.
-        If myUser.power = Usr.Off Then
+        If myUser.power = power.pViewer Then
             sbp_Comm.Text = "  File  "
         Else
             sbp_Comm.Text = "  " & InterfaceTxt & "  "
@@ -437,7 +437,7 @@ Partial Friend Class K_MAIN
             ' The simulation curve file is read only until a read succeeds; it is required only
             ' when communication is off.
             If SimCurve_valid = False Then SimCurve_valid = SimCurve_Read()
-            If commState = Com.Off And SimCurve_valid = False Then
+            If commState = K_COMM.simulated And SimCurve_valid = False Then
                 MsgBox("File  'SimCurve.dat'  not found ...  ", MsgBoxStyle.Information)
                 Exit Sub
             End If
