@@ -1,0 +1,94 @@
+Imports System.Threading
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every test body on one STA thread, so that each form lives on the thread that pumps its
+''' messages, and acts on modal dialogs from inside their message loops.
+''' </summary>
+Friend Module UI
+    Private ReadOnly Queue As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly Worker As Thread = Start_Worker()
+
+    Private Function Start_Worker() As Thread
+        Dim t As New Thread(Sub()
+                                For Each a As Action In Queue.GetConsumingEnumerable()
+                                    a()
+                                Next
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
+
+    Public Sub Run(ByVal body As Action)
+        Dim err As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        Queue.Add(Sub()
+                      Try
+                          body()
+                      Catch ex As Exception
+                          err = ex
+                      Finally
+                          For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+                              f.Hide()
+                          Next
+                          done.Set()
+                      End Try
+                  End Sub)
+        If Not done.Wait(180000) Then Throw New TimeoutException("UI thread")
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ''' <summary>Runs act once a visible form of type T is open, from inside any modal loop.</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If TypeOf f Is T AndAlso f.Visible Then
+                                        tm.Dispose()
+                                        act(CType(f, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Runs act after ms milliseconds of message pumping.</summary>
+    Public Sub Later(ByVal ms As Integer, ByVal act As Action)
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = ms}
+        AddHandler tm.Tick, Sub()
+                                tm.Dispose()
+                                act()
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Public Sub Pump(ByVal ms As Integer)
+        Dim till As Date = Now.AddMilliseconds(ms)
+        Do While Now < till
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>A new empty program folder, as myPath holds it (with the trailing "\").</summary>
+    Public Function New_Folder() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "teltefen_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir & "\"
+    End Function
+
+    ''' <summary>The login as K_MAIN_Load opens it, with dir as the program folder.</summary>
+    Public Sub Login(ByVal dir As String)
+        show_about = False
+        do_start = False
+        Global.TELTEFEN.My.MyProject.Forms.K_LOAD = Nothing
+        AddHandler Global.TELTEFEN.My.MyProject.Forms.K_LOAD.Load, Sub()
+                                                        myPath = dir
+                                                        Environment.CurrentDirectory = dir
+                                                    End Sub
+        Global.TELTEFEN.My.MyProject.Forms.K_LOAD.ShowDialog()
+    End Sub
+End Module
