@@ -21,6 +21,8 @@ Friend Class K_UPDATE
         prev_psw = psw
         psw = psw_update
         Me.Text = " " & cTitel & "  -  Update"
+        Me.Top = K_USER.MainTop
+        Me.Left = MainRight - Me.Width
         Init_Panel(pnlCmd, False)
         Update_Read()
         txtSource.Text = intranet
