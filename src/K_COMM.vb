@@ -50,7 +50,6 @@ Module K_COMM
                 With K_MAIN.SerialPort
                     .DataBits = 8
                     .PortName = COM_Port
-                    .ReceivedBytesThreshold = 1
                     ' Select Case 2 always takes the K300 branch, and COM_Mode was just set to 0,
                     ' so the port always opens as 4800,n,8,2 in compatible mode.
                     Select Case 2
