@@ -151,8 +151,9 @@ Module K_COMM
     Sub ComGet()
         Try
             If commState = COM_is_open Then
-                ' comRx only grows here; the callers clear it before each exchange.
-                comRx = comRx & K_MAIN.SerialPort.ReadExisting()
+                ' comRx only grows here; the callers clear it before each exchange. Mono's
+                ' ReadExisting waits for a byte, so it is called only when one has arrived.
+                If K_MAIN.SerialPort.BytesToRead > 0 Then comRx = comRx & K_MAIN.SerialPort.ReadExisting()
             End If
         Catch ex As Exception
             ' COM_Error is only set here; ComSend clears it.

@@ -184,7 +184,7 @@ Partial Class K_MAIN
                                 Dim sysName As String
                                 ' The first matching Case wins. For example, the fallback 39190
                                 ' falls in 39189 To 39250 and gives K332AN with Hardware 112.
-                                Select Case vw
+                                Select Case vw And &HFFFF
                                     Case 38672 '&H9710 for IP for K332abs
                                         Hardware = 111
                                         sysName = "K332abs"

@@ -55,6 +55,30 @@ Friend Module UI
         tm.Start()
     End Sub
 
+    ''' <summary>Answers the next message box with the given button.</summary>
+    Public Sub Answer_MsgBox(ByVal result As DialogResult)
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+                                        tm.Dispose()
+                                        f.DialogResult = result
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Pumps messages until done() or ms have passed.</summary>
+    Public Sub Pump_Until(ByVal done As Func(Of Boolean), ByVal ms As Integer)
+        Dim till As Date = Now.AddMilliseconds(ms)
+        Do Until done() Or Now > till
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
     ''' <summary>Runs act after ms milliseconds of message pumping.</summary>
     Public Sub Later(ByVal ms As Integer, ByVal act As Action)
         Dim tm As New System.Windows.Forms.Timer With {.Interval = ms}

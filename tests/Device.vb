@@ -1,0 +1,83 @@
+Imports System.Threading
+
+''' <summary>
+''' The controller stand-in on a pseudo-terminal linked as COM1 into a program folder, as
+''' stubs/Controller/run starts it; and the main window started once against it with RS232.
+''' </summary>
+Friend Class Device
+    Private ReadOnly Line As Process
+    Private Stand_in As Process
+    Private ReadOnly Folder As String
+
+    Public Sub New(ByVal dir As String)
+        Folder = dir.TrimEnd("\"c)
+        Line = Process.Start("socat", "pty,raw,echo=0,link=" & Folder & "/COM1 pty,raw,echo=0,link=" & Folder & "/controller")
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                             [Stop]()
+                                                             If Not Line.HasExited Then Line.Kill()
+                                                         End Sub
+        Do Until File.Exists(Folder & "/COM1") And File.Exists(Folder & "/controller")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>(Re)starts the stand-in with the given arguments (--pex=, --faulty).</summary>
+    Public Sub Start(Optional ByVal args As String = "")
+        [Stop]()
+        Stand_in = Process.Start("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controller.exe") & " " & Folder & "/controller " & args)
+        Thread.Sleep(500)
+    End Sub
+
+    Public Sub [Stop]()
+        If Stand_in IsNot Nothing AndAlso Not Stand_in.HasExited Then Stand_in.Kill() : Stand_in.WaitForExit()
+    End Sub
+
+    Private Shared Main_Line As Device
+
+    ''' <summary>
+    ''' The program as its users start it with RS232 on COM1: K_MAIN shows K_LOAD, the Setup user
+    ''' names the administrator in K_SETT, who logs in (password twice) and starts.
+    ''' </summary>
+    Public Shared Function Main_Window() As Device
+        If Main_Line IsNot Nothing Then
+            ' other tests share the program's modules: its folder, settings and port come back
+            myPath = Main_Line.Folder & "\"
+            Environment.CurrentDirectory = Main_Line.Folder
+            USER_Read()
+            CommClose()
+            CommOpen()
+            Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Show()
+            Return Main_Line
+        End If
+        Dim dir As String = UI.New_Folder()
+        Main_Line = New Device(dir)
+        Main_Line.Start()
+        show_about = False
+        do_start = False
+        Global.TELTEFEN.My.MyProject.Forms.K_LOAD = Nothing
+        AddHandler Global.TELTEFEN.My.MyProject.Forms.K_LOAD.Load, Sub()
+                                                        myPath = dir
+                                                        Environment.CurrentDirectory = dir
+                                                    End Sub
+        UI.WhenShown(Of K_SETT)(Sub(f)
+                                    f.fgSett.Rows(0).Cells(1).Value = "Lab 1"
+                                    f.fgUsers.Rows(1).Cells(1).Value = "Ad"
+                                    f.fgUsers.Rows(1).Cells(2).Value = "AD"
+                                    f.cmdOK.PerformClick()
+                                    UI.Later(500, Sub()
+                                                      With Global.TELTEFEN.My.MyProject.Forms.K_LOAD
+                                                          For k As Integer = 1 To 2
+                                                              .txtUser.Text = "Ad"
+                                                              .txtPassword.Text = "abcd"
+                                                              .cmdLogin.PerformClick()
+                                                          Next
+                                                          .cmdStart.PerformClick()
+                                                      End With
+                                                  End Sub)
+                                End Sub)
+        Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Show()
+        UI.Pump(3000)
+        USER_Write()
+        Return Main_Line
+    End Function
+End Class
