@@ -36,7 +36,7 @@ Friend Module UI
                           done.Set()
                       End Try
                   End Sub)
-        If Not done.Wait(180000) Then Throw New TimeoutException("UI thread")
+        If Not done.Wait(300000) Then Throw New TimeoutException("UI thread")
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 

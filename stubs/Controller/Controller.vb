@@ -10,8 +10,8 @@
 ' It models one pressure-time curve per test (K0 = 1 for the 20-l sphere, 21 for the 1 m3 vessel,
 ' ignition delay T0 in 5 counts per ms) and derives every result register from it, the pressure
 ' amplifier (V0 run/hold, V1/V2, W1/W2, offsets J1/J2, test DAC U1) and the RAM and EPROM tests.
-' Arguments: the device, then optional --pex=<bar> (0: the dust does not ignite) and --faulty
-' (an amplifier with a large offset and a wrong gain).
+' Arguments: the device, then optional --pex=<bar> (0: the dust does not ignite), --t1=<ms> (the
+' combustion time) and --faulty (an amplifier with a large offset and a wrong gain).
 Module Controller
 
     Const Samples As Integer = 500
@@ -22,6 +22,7 @@ Module Controller
     Dim Outputs As Integer
     Const Inputs As Integer = &HFE              ' active low: bit 0 safety switch closed
     Dim Pex As Double = 7.0
+    Dim Burn As Double = 0                      ' combustion time t1 in ms; 0: the vessel's own
     Dim Offset() As Integer = {0, 9, -6}        ' amplifier offsets of channels 1 and 2 in counts
     Dim Gain As Double = 1.0
     ReadOnly Curve(2, Samples - 1) As Integer   ' 12-bit samples, 100 = the pressure at ignition
@@ -29,6 +30,7 @@ Module Controller
     Sub Main(ByVal args As String())
         For Each a As String In args
             If a.StartsWith("--pex=") Then Pex = Val(a.Substring(6))
+            If a.StartsWith("--t1=") Then Burn = Val(a.Substring(5))
             If a = "--faulty" Then Offset = {0, 80, 75} : Gain = 1.25
         Next
         SetReg("I", 0, 1)          ' bit 0: trigger free
@@ -138,7 +140,7 @@ Module Controller
         Dim res As Double = If(m3, 2.0, 0.4)           ' ms per sample
         Dim td As Double = If(m3, 20, 10)
         Dim Pa As Double = If(m3, 0, -0.6)
-        Dim t1 As Double = If(m3, 100, 40)
+        Dim t1 As Double = If(Burn > 0, Burn, If(m3, 100, 40))
         Dim tz As Double = td + Reg("T", 0) / 5.0
         SetReg("S", 0, CInt(1000 * res / 2))
         For ch As Integer = 1 To 2
