@@ -55,6 +55,9 @@ Friend Module UI
         tm.Start()
     End Sub
 
+    ''' <summary>The text of the message box that Answer_MsgBox answered last.</summary>
+    Public Last_MsgBox As String = ""
+
     ''' <summary>Answers the next message box with the given button.</summary>
     Public Sub Answer_MsgBox(ByVal result As DialogResult)
         Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -62,6 +65,7 @@ Friend Module UI
                                 For Each f As Form In Application.OpenForms
                                     If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
                                         tm.Dispose()
+                                        Last_MsgBox = CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                                         f.DialogResult = result
                                         Exit For
                                     End If
