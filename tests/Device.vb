@@ -80,4 +80,18 @@ Friend Class Device
         USER_Write()
         Return Main_Line
     End Function
+
+    ''' <summary>Next test as a user runs it: series 1, tv 60 ms, 500 g/m3, Start, OK.</summary>
+    Public Shared Sub Next_Test()
+        UI.WhenShown(Of K_NEXT)(Sub(f)
+                                    f.cboSeries.Text = "1"
+                                    f.cboTv.Text = "60"
+                                    f.cbogm3.Text = "500"
+                                    UI.Pump_Until(Function() f.cmdStart.Visible, 5000)
+                                    UI.Answer_MsgBox(DialogResult.OK)
+                                    f.cmdStart.PerformClick()
+                                    UI.Pump_Until(Function() Not f.Visible, 60000)
+                                End Sub)
+        Global.TELTEFEN.My.MyProject.Forms.K_MAIN.cmdNext.PerformClick()
+    End Sub
 End Class

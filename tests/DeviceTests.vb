@@ -143,16 +143,7 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim tests As Integer = Kglobal.TestCnt
-                   UI.WhenShown(Of K_NEXT)(Sub(f)
-                                               f.cboSeries.Text = "1"
-                                               f.cboTv.Text = "60"
-                                               f.cbogm3.Text = "500"
-                                               UI.Pump_Until(Function() f.cmdStart.Visible, 5000)
-                                               UI.Answer_MsgBox(DialogResult.OK)
-                                               f.cmdStart.PerformClick()
-                                               UI.Pump_Until(Function() Not f.Visible, 60000)
-                                           End Sub)
-                   Global.TELTEFEN.My.MyProject.Forms.K_MAIN.cmdNext.PerformClick()
+                   Device.Next_Test()
                    Assert.Equal(tests + 1, Kglobal.TestCnt)
                    With Ktests(Kglobal.TestCnt)
                        Assert.True(.valid)

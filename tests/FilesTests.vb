@@ -8,16 +8,7 @@ Public Class FilesTests
         InterfaceNo = 0
         CommOpen()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SimCurve.dat"), myPath & "SimCurve.dat", True)
-        UI.WhenShown(Of K_NEXT)(Sub(f)
-                                    f.cboSeries.Text = "1"
-                                    f.cboTv.Text = "60"
-                                    f.cbogm3.Text = "500"
-                                    UI.Pump_Until(Function() f.cmdStart.Visible, 5000)
-                                    UI.Answer_MsgBox(DialogResult.OK)
-                                    f.cmdStart.PerformClick()
-                                    UI.Pump_Until(Function() Not f.Visible, 30000)
-                                End Sub)
-        Global.TELTEFEN.My.MyProject.Forms.K_MAIN.cmdNext.PerformClick()
+        Device.Next_Test()
     End Sub
 
     <Fact>
