@@ -69,11 +69,11 @@ Module K_SUBS
         Dim myProc As New Process
         Try
             If Trim(item) = "" Then
-                ' HelpLang 1 picks the English manual. Any other value picks German.
+                ' HelpLang 1 (cGerm) picks the German manual. Any other value picks English.
                 If K_USER.HelpLang = 1 Then
-                    item = "B000_070.pdf"   ' user manual EN
+                    item = "B000_070.pdf"   ' user manual GER
                 Else
-                    item = "B000_071.pdf"   ' user manual GER
+                    item = "B000_071.pdf"   ' user manual EN
                 End If
             End If
 
