@@ -76,7 +76,7 @@ Friend Class Device
                                                   End Sub)
                                 End Sub)
         Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Show()
-        UI.Pump(3000)
+        UI.Pump_Until(Function() Ctrlsys_serial <> 0, 30000)
         USER_Write()
         Return Main_Line
     End Function

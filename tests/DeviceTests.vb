@@ -1,10 +1,10 @@
 ''' <summary>The serial jobs, each through the program's own form and K_COMM against the stand-in.</summary>
 Public Class DeviceTests
 
-    ''' <summary>Opens a dialog by its menu code and acts on it once Timer_Main has run it for ms.</summary>
-    Private Shared Sub Dialog(Of T As Form)(ByVal code As Short, ByVal ms As Integer, ByVal act As Action(Of T))
+    ''' <summary>Opens a dialog by its menu code and acts on it once Timer_Main has run it until ready.</summary>
+    Private Shared Sub Dialog(Of T As Form)(ByVal code As Short, ByVal ready As Func(Of T, Boolean), ByVal act As Action(Of T))
         UI.WhenShown(Of T)(Sub(f)
-                               UI.Pump(ms)
+                               UI.Pump_Until(Function() ready(f), 60000)
                                act(f)
                                f.Close()
                            End Sub)
@@ -15,7 +15,6 @@ Public Class DeviceTests
     Public Sub Start_identifies_the_controller_on_RS232()
         UI.Run(Sub()
                    Device.Main_Window()
-                   UI.Pump(1000)
                    Assert.Equal("K332AN - 9915", ctrlsys)
                    Assert.Equal(120345, Ctrlsys_serial)
                    Assert.Equal(7, Ctrlsys_unit)
@@ -28,7 +27,7 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim counts As String = ""
-                   Dialog(Of K_COM)(30, 2000, Sub(f) counts = f.lb_write.Text.Trim & "/" & f.lb_wfail.Text.Trim & "/" & f.lb_rfail.Text.Trim & "/" & f.lb_failures.Text.Trim)
+                   Dialog(Of K_COM)(30, Function(f) CInt(f.lb_write.Text) >= 3, Sub(f) counts = f.lb_write.Text.Trim & "/" & f.lb_wfail.Text.Trim & "/" & f.lb_rfail.Text.Trim & "/" & f.lb_failures.Text.Trim)
                    Dim c() As String = counts.Split("/"c)
                    Assert.True(CInt(c(0)) >= 3, counts)
                    Assert.Equal("0/0/0", c(1) & "/" & c(2) & "/" & c(3))
@@ -42,7 +41,7 @@ Public Class DeviceTests
                    line.Stop()
                    Dim wfail As Integer
                    Try
-                       Dialog(Of K_COM)(30, 2000, Sub(f) wfail = CInt(f.lb_wfail.Text))
+                       Dialog(Of K_COM)(30, Function(f) CInt(f.lb_wfail.Text) > 0, Sub(f) wfail = CInt(f.lb_wfail.Text))
                    Finally
                        line.Start()
                    End Try
@@ -55,7 +54,7 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim leds As String = ""
-                   Dialog(Of K_IO)(50, 1500, Sub(f) leds = f.LedOn_0.Visible & "/" & f.LedOn_1.Visible & "/" & f.LedOn_2.Visible)
+                   Dialog(Of K_IO)(50, Function(f) f.LedOn_0.Visible, Sub(f) leds = f.LedOn_0.Visible & "/" & f.LedOn_1.Visible & "/" & f.LedOn_2.Visible)
                    Assert.Equal("True/False/False", leds)
                End Sub)
     End Sub
@@ -65,13 +64,13 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim note As String = "", pressure As String = ""
-                   Dialog(Of K_MEAS)(70, 500, Sub(f)
+                   Dialog(Of K_MEAS)(70, Function(f) True, Sub(f)
                                                   f.MnuOffset.PerformClick()
                                                   f.cmdOffsetStart.PerformClick()
-                                                  UI.Pump(3000)
+                                                  UI.Pump_Until(Function() f.lbOffset_note.Text = "done", 20000)
                                                   note = f.lbOffset_note.Text
                                                   f.cmdOffsetExit.PerformClick()
-                                                  UI.Pump(2500)
+                                                  UI.Pump_Until(Function() ("" & CStr(f.fgPressure.Rows(2).Cells(1).Value)).Trim = "0.00", 10000)
                                                   pressure = f.fgPressure.Rows(2).Cells(1).Value.ToString
                                               End Sub)
                    Assert.Equal("done", note)
@@ -88,14 +87,14 @@ Public Class DeviceTests
                    line.Start("--faulty")
                    Dim offsetNote As String = "", testNote As String = ""
                    Try
-                       Dialog(Of K_MEAS)(70, 500, Sub(f)
+                       Dialog(Of K_MEAS)(70, Function(f) True, Sub(f)
                                                       f.MnuOffset.PerformClick()
                                                       f.cmdOffsetStart.PerformClick()
-                                                      UI.Pump(3000)
+                                                      UI.Pump_Until(Function() f.lbOffset_note.Text = "faulty !", 20000)
                                                       offsetNote = f.lbOffset_note.Text
                                                       f.MnuChannel(1)
                                                       f.cmdTestStart.PerformClick()
-                                                      UI.Pump(4000)
+                                                      UI.Pump_Until(Function() f.lbTest_note.Text = "check settings !", 20000)
                                                       testNote = f.lbTest_note.Text
                                                   End Sub)
                    Finally
@@ -111,7 +110,7 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim seen As String = ""
-                   Dialog(Of K_SETUP)(130, 4000, Sub(f) seen = f.lb_RAM.Text & "/" & f.lb_EPROM.Text & "/" & f.lb_version.Text & "/" & f.txtSerial.Text & "/" & f.txtUnit.Text)
+                   Dialog(Of K_SETUP)(130, Function(f) f.txtUnit.Text <> "", Sub(f) seen = f.lb_RAM.Text & "/" & f.lb_EPROM.Text & "/" & f.lb_version.Text & "/" & f.txtSerial.Text & "/" & f.txtUnit.Text)
                    Assert.Equal("passed/passed/120/120345/7", seen)
                End Sub)
     End Sub
@@ -121,7 +120,7 @@ Public Class DeviceTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim x5 As String = ""
-                   Dialog(Of K_VARS)(160, 20000, Sub(f)
+                   Dialog(Of K_VARS)(160, Function(f) f.fg.Rows(f.fg.Rows.Count - 1).Cells(1).Value IsNot Nothing, Sub(f)
                                                      For Each r As DataGridViewRow In f.fg.Rows
                                                          If r.Cells(0).Value IsNot Nothing AndAlso r.Cells(0).Value.ToString.Trim = "X05" Then x5 = r.Cells(1).Value.ToString.Trim
                                                          If r.Cells(0).Value IsNot Nothing AndAlso r.Cells(0).Value.ToString.Trim = "Y03" Then

@@ -34,7 +34,7 @@ Public Class FilesTests
                    Global.TELTEFEN.My.MyProject.Forms.K_MAIN.ProdText_0.Text = "Maize starch"
                    Dim pages As New Dictionary(Of String, String)
                    UI.WhenShown(Of K_REP)(Sub(f)
-                                              UI.Pump(3000)
+                                              UI.Pump_Until(Function() f.TabControl.TabPages.Count > 3, 30000)
                                               For Each tp As TabPage In f.TabControl.TabPages
                                                   pages(tp.Text.Trim) = tp.Controls(0).Text
                                               Next
