@@ -1415,8 +1415,8 @@ Module K_FILE
 
                         'write  LEDIT-BACKUP for TELTEFEN8 or K6
                         If caller_ledit Then
-                            ' Imported and locked sources are logged with auLeditBackup and
-                            ' ordinary saves with auFileBackup. Neither entry is written to disk
+                            ' Imported and locked sources are logged as acoImport and ordinary
+                            ' saves as acoFileSaved. Neither entry is written to disk
                             ' yet.
                             Call Write_AuditEvent(atyUserCmd, acoImport, 0, 0, 0, False)
                         Else '(OPEN,SAVE,SAVE AS...)
@@ -1773,7 +1773,7 @@ Module K_FILE
                 If K_USER.BelnonorAG Then Kglobal.locked = False
 
                 ' An unlocked file whose vessel differs from the configured vessel becomes locked
-                ' whenever K_COMM is not in the disconnected state.
+                ' whenever K_COMM is not simulated.
                 If Not Kglobal.locked And Kequipm.Vessel <> K_USER.Vessel Then
                     If K_COMM.commState <> K_COMM.simulated Then
                         Kglobal.locked = True

@@ -210,7 +210,8 @@ Partial Friend Class K_MAIN
 
         sbp_User.Text = "  " & myUser.username & "  "
         sbp_Level.Text = "  " & GetAuthorizationName(myUser.power) & "  "
-        ' Without a user level the status bar shows file mode instead of the interface name.
+        ' The viewer level (also the viewer mode for a file given at start) shows file mode instead
+        ' of the interface name.
         If myUser.power = power.pViewer Then
             sbp_Comm.Text = "  File  "
         Else
