@@ -18,9 +18,9 @@ Public Class K_OPEN
     Private Sub K_OPEN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         ' The previous psw value is restored in FormClosing. While this dialog is open, psw holds
-        ' 160.
+        ' psw_open.
         Me.prev_psw = K_GBL.psw
-        K_GBL.psw = 160
+        K_GBL.psw = psw_open
         Me.FormLoaded = False
         ' For example, on a 1080-pixel-high screen the top is placed at 54.
         Me.Top = 0.05 * K_GBL.MScreen.Height
@@ -167,7 +167,9 @@ Public Class K_OPEN
             .SuspendLayout()
             .Rows.Clear()
             ' The legacy pattern K*.* also matches KEYFILE.DAT. Open_File refuses that file.
-            For Each fInfo In allFiles.GetFiles(fSpec)
+            ' The pattern ignores letter case, as it does on Windows.
+            For Each fInfo In allFiles.GetFiles()
+                If Not fInfo.Name.ToUpperInvariant Like fSpec.ToUpperInvariant Then Continue For
                 fRead = ""
                 ' Files under 64000 bytes take their product name from the first 40 raw bytes.
                 ' Larger files are listed only for K20 or 1m3, where the name is read as a

@@ -1,0 +1,22 @@
+Public Class ProductFilesTests
+
+    <Fact>
+    Public Sub Open_product_lists_the_products_with_their_names_whatever_the_letter_case()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   File.Copy(DefPath & DefFile, DefPath & "lower.k20", True)
+                   Dim rows As New List(Of String), pswSeen As Integer
+                   UI.WhenShown(Of K_OPEN)(Sub(f)
+                                               pswSeen = psw
+                                               For Each r As DataGridViewRow In f.fgFiles.Rows
+                                                   rows.Add(CStr(r.Cells(0).Value).Trim & "=" & CStr(r.Cells(1).Value).Trim)
+                                               Next
+                                               f.Close()
+                                           End Sub)
+                   Menu_Branch(90)
+                   Assert.Equal(psw_open, pswSeen)
+                   Assert.Contains(DefFile & "=" & Kproduct.Trim, rows)
+                   Assert.Contains("lower.k20=" & Kproduct.Trim, rows)
+               End Sub)
+    End Sub
+End Class
