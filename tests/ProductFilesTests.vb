@@ -38,4 +38,34 @@ Public Class ProductFilesTests
                    Assert.True(Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Visible)
                End Sub)
     End Sub
+
+    ''' <summary>File > Open - product, choosing the file by name.</summary>
+    Private Shared Sub Open_Product(ByVal name As String)
+        UI.WhenShown(Of K_OPEN)(Sub(f)
+                                    For Each r As DataGridViewRow In f.fgFiles.Rows
+                                        If CStr(r.Cells(0).Value).Trim = name Then f.fgFiles.CurrentCell = r.Cells(0)
+                                    Next
+                                    f.cmdOpen.PerformClick()
+                                End Sub)
+        Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuOpenProduct.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Product_info_is_saved_to_the_file_and_shown_again_after_reopening()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim first As String = DefFile
+                   File.Copy(DefPath & first, DefPath & "other.K20", True)
+                   main.ProdText_0.Text = "Maize starch"
+                   main.ProdText_1.Text = "Mill AG"
+                   main.ProdText_comment.Text = "dried for 2 h"
+                   Open_Product("other.K20")
+                   Assert.NotEqual("Maize starch", main.ProdText_0.Text.Trim)
+                   Open_Product(first)
+                   Assert.Equal("Maize starch", main.ProdText_0.Text.Trim)
+                   Assert.Equal("Mill AG", main.ProdText_1.Text.Trim)
+                   Assert.Equal("dried for 2 h", main.ProdText_comment.Text.Trim)
+               End Sub)
+    End Sub
 End Class
