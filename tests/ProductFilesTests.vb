@@ -68,4 +68,33 @@ Public Class ProductFilesTests
                    Assert.Equal("dried for 2 h", main.ProdText_comment.Text.Trim)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub New_product_writes_a_new_file_and_shows_it()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   UI.Answer_MsgBox(DialogResult.OK)
+                   UI.Answer_FileDialog(main.SaveFileDialog, "Flour.K20")
+                   main.MnuNew.PerformClick()
+                   Assert.Equal("Flour.K20", DefFile)
+                   Assert.True(File.Exists(DefPath & "Flour.K20"))
+                   Assert.Contains("Flour.K20", main.sbp_Filename.Text)
+                   Assert.Equal(0, Kglobal.TestCnt)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_as_writes_the_copy_and_its_audit_entry()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   UI.Answer_FileDialog(main.SaveFileDialog, "Copy.K20")
+                   main.MnuSave.PerformClick()
+                   Assert.Equal("Copy.K20", DefFile)
+                   Assert.True(File.Exists(DefPath & "Copy.K20"))
+                   Assert.Equal(acoFileSaved, Audit(Kglobal.last_audit).audit_code)
+                   Assert.Equal(atyUserCmd, Audit(Kglobal.last_audit).audit_type)
+               End Sub)
+    End Sub
 End Class

@@ -74,6 +74,20 @@ Friend Module UI
         tm.Start()
     End Sub
 
+    ''' <summary>Answers the next showing of a file dialog with a file name, as typed and confirmed.</summary>
+    Public Sub Answer_FileDialog(ByVal dialog As FileDialog, ByVal name As String)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                Dim f As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form)
+                                If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                tm.Dispose()
+                                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
+                                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
+                            End Sub
+        tm.Start()
+    End Sub
+
     ''' <summary>Pumps messages until done() or ms have passed.</summary>
     Public Sub Pump_Until(ByVal done As Func(Of Boolean), ByVal ms As Integer)
         Dim till As Date = Now.AddMilliseconds(ms)
