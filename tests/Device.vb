@@ -40,10 +40,14 @@ Friend Class Device
     ''' </summary>
     Public Shared Function Main_Window() As Device
         If Main_Line IsNot Nothing Then
-            ' other tests share the program's modules: its folder, settings and port come back
+            ' other tests share the program's modules: its folder, settings and port come back,
+            ' and the file the window has open stays
+            Dim file As String = DefFile, folder As String = DefPath
             myPath = Main_Line.Folder & "\"
             Environment.CurrentDirectory = Main_Line.Folder
             USER_Read()
+            DefFile = file
+            DefPath = folder
             CommClose()
             CommOpen()
             Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Show()
