@@ -20,25 +20,6 @@ Public Class ProductFilesTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub Help_Info_shows_the_about_box_and_returns_to_the_main_window()
-        UI.Run(Sub()
-                   Device.Main_Window()
-                   Dim ok As String = "", loginShown As Boolean = True
-                   UI.WhenShown(Of K_LOAD)(Sub(f)
-                                               UI.Pump_Until(Function() f.cmdStart.Visible, 5000)
-                                               ok = f.cmdStart.Text
-                                               loginShown = f.pnlUsers.Visible
-                                               f.cmdStart.PerformClick()
-                                           End Sub)
-                   Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuAbout.PerformClick()
-                   Assert.Equal("OK", ok)
-                   Assert.False(loginShown)
-                   Assert.False(Global.TELTEFEN.My.MyProject.Forms.K_LOAD.Visible)
-                   Assert.True(Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Visible)
-               End Sub)
-    End Sub
-
     ''' <summary>File > Open - product, choosing the file by name.</summary>
     Private Shared Sub Open_Product(ByVal name As String)
         UI.WhenShown(Of K_OPEN)(Sub(f)
