@@ -40,19 +40,28 @@ Friend Module UI
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Runs act once a visible form of type T is open, from inside any modal loop.</summary>
-    Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+    ''' <summary>Runs act once, on the first visible form that find returns, from inside any modal loop.</summary>
+    Private Sub When_Visible(ByVal find As Func(Of Form), ByVal act As Action(Of Form))
         Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
-                                        tm.Dispose()
-                                        act(CType(f, T))
-                                        Exit For
-                                    End If
-                                Next
+                                Dim f As Form = find()
+                                If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                tm.Dispose()
+                                act(f)
                             End Sub
         tm.Start()
+    End Sub
+
+    Private Function Open_Form(ByVal match As Func(Of Form, Boolean)) As Form
+        For Each f As Form In Application.OpenForms
+            If match(f) AndAlso f.Visible Then Return f
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Runs act once a visible form of type T is open, from inside any modal loop.</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+        When_Visible(Function() Open_Form(Function(f) TypeOf f Is T), Sub(f) act(CType(f, T)))
     End Sub
 
     ''' <summary>The text of the message box that Answer_MsgBox answered last.</summary>
@@ -60,32 +69,21 @@ Friend Module UI
 
     ''' <summary>Answers the next message box with the given button.</summary>
     Public Sub Answer_MsgBox(ByVal result As DialogResult)
-        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
-                                        tm.Dispose()
-                                        Last_MsgBox = CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                                        f.DialogResult = result
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
+        When_Visible(Function() Open_Form(Function(f) f.GetType.Name = "MessageBoxForm"),
+                     Sub(f)
+                         Last_MsgBox = CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                         f.DialogResult = result
+                     End Sub)
     End Sub
 
     ''' <summary>Answers the next showing of a file dialog with a file name, as typed and confirmed.</summary>
     Public Sub Answer_FileDialog(ByVal dialog As FileDialog, ByVal name As String)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f As Form = CType(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form)
-                                If f Is Nothing OrElse Not f.Visible Then Exit Sub
-                                tm.Dispose()
-                                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
-                                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
-                            End Sub
-        tm.Start()
+        When_Visible(Function() CType(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form),
+                     Sub(f)
+                         CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
+                         GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
+                     End Sub)
     End Sub
 
     ''' <summary>Pumps messages until done() or ms have passed.</summary>
