@@ -78,4 +78,212 @@ Public Class ProductFilesTests
                    Assert.Equal(atyUserCmd, Audit(Kglobal.last_audit).audit_type)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Open_product_lists_another_folder_and_opens_by_Enter()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim other As String = UI.New_Folder()
+                   File.Copy(DefPath & DefFile, other & "Elsewhere.K20")
+                   Dim rows As New List(Of String)
+                   UI.WhenShown(Of K_OPEN)(Sub(f)
+                                               UI.Answer_FolderDialog(main.FolderBrowserDialog, other.TrimEnd("\"c))
+                                               f.cmdDefPath.PerformClick()
+                                               For Each r As DataGridViewRow In f.fgFiles.Rows
+                                                   rows.Add(CStr(r.Cells(0).Value))
+                                               Next
+                                               f.fgFiles.CurrentCell = f.fgFiles.Rows(0).Cells(0)
+                                               GetType(K_OPEN).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {New KeyEventArgs(Keys.Enter)})
+                                           End Sub)
+                   main.MnuOpenProduct.PerformClick()
+                   Assert.Equal({"Elsewhere.K20"}, rows)
+                   Assert.Equal("Elsewhere.K20", DefFile)
+                   Assert.Equal(other, DefPath)
+                   Assert.Contains("Elsewhere.K20", main.sbp_Filename.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Open_filename_refuses_the_keyfile_and_opens_a_TELTEFEN7_file()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   File.Copy(DefPath & DefFile, DefPath & "Seven.K20", True)
+                   UI.Answer_MsgBox(DialogResult.OK)
+                   UI.Answer_FileDialog(main.OpenFileDialog, myPath.TrimEnd("\"c) & "/KeyFile.dat")
+                   main.MnuOpen.PerformClick()
+                   Assert.Contains("keyfile", UI.Last_MsgBox)
+                   UI.Answer_FileDialog(main.OpenFileDialog, "Seven.K20")
+                   main.MnuOpen.PerformClick()
+                   Assert.Equal("Seven.K20", DefFile)
+                   Assert.False(Kglobal.is_upgrade)
+                   Assert.Contains("Seven.K20", main.sbp_Filename.Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>A TELTEFEN6 pair as K_FILE_6 reads it: the K file (header, 10 procedures, result block, test records) and the C file (result blocks).</summary>
+    Private Shared Sub Write_K6_Pair(ByVal folder As String, ByVal name As String)
+        Dim block As New MemoryStream(New Byte(2399) {})
+        Dim w As New BinaryWriter(block)
+        For Each v As Short In {1, 1, 1, 1}      ' TestNo, SerieNo, Proc_No, CPointer
+            w.Write(v)
+        Next
+        block.Position = 198 : w.Write(CShort(1)) ' Revision
+        block.Position = 400
+        For i As Integer = 1 To 500
+            w.Write(CShort(700 * Math.Sin(Math.Min(i, 100) * Math.PI / 200)))
+        Next
+        w = New BinaryWriter(File.Create(folder & name))
+        w.Write(Text.Encoding.ASCII.GetBytes("Old dust".PadRight(40)))
+        For Each v As Short In {1, 1, 1, 6000, 0, 0, 0, 0, 0, 1}  ' TestNo .. TestCnt
+            w.Write(v)
+        Next
+        w.Write(New Byte(39) {})                                    ' Funct, undef
+        For p As Integer = 0 To 9
+            w.Write(New Byte(99) {})
+            w.Write(Text.Encoding.ASCII.GetBytes(If(p = 1, "Indices", "").PadRight(80) & "Lab 6".PadRight(20)))
+        Next
+        w.Write(block.ToArray)
+        For Each v As Short In {1, 1, 1, 1}                         ' test record: TestNo, SerieNo, Proc_No, CPointer
+            w.Write(v)
+        Next
+        w.Write(New Byte(31) {})
+        w.Write(CShort(72))                                         ' Pex
+        w.Write(New Byte(37) {})
+        w.Write(Text.Encoding.ASCII.GetBytes("first".PadRight(20)))
+        w.Close()
+        File.WriteAllBytes(folder & "C" & name.Substring(1), block.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Open_filename_imports_a_TELTEFEN6_pair_that_stays_locked_until_saved_as()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim old As String = UI.New_Folder()
+                   Write_K6_Pair(old, "K030614.DAT")
+                   UI.Answer_FileDialog(main.OpenFileDialog, old.TrimEnd("\"c) & "/K030614.DAT")
+                   main.MnuOpen.PerformClick()
+                   Assert.True(Kglobal.is_upgrade)
+                   Assert.True(Kglobal.locked)
+                   Assert.Equal("Old dust", Kproduct.Trim)
+                   Assert.Equal(1, Kglobal.TestCnt)
+                   Assert.Equal(" TELTEFEN6 file, locked", main.lbStatus.Text)
+                   UI.Answer_FileDialog(main.SaveFileDialog, Nothing)
+                   main.MnuSave.PerformClick()
+                   Assert.Equal("K030614_i6.K20", DefFile)
+                   Assert.True(File.Exists(old & "K030614_i6.K20"))
+                   Assert.False(Kglobal.is_upgrade)
+                   Assert.False(Kglobal.locked)
+                   Assert.Equal(" unlocked", main.lbStatus.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Help_info_shows_the_about_box_whose_OK_returns_to_the_main_window()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   ' the login that started the window is the dialog Help > Info shows again
+                   UI.WhenShown(Of K_LOAD)(Sub(f)
+                                               UI.Pump_Until(Function() f.cmdLogin.Visible, 5000)
+                                               f.txtUser.Text = "Ad"
+                                               f.txtPassword.Text = "abcd"
+                                               f.cmdLogin.PerformClick()
+                                               f.cmdStart.PerformClick()
+                                           End Sub)
+                   CommClose()
+                   UI.Login(myPath)
+                   Dim okText As String = ""
+                   UI.WhenShown(Of K_LOAD)(Sub(f)
+                                               okText = f.cmdStart.Text
+                                               f.cmdStart.PerformClick()
+                                           End Sub)
+                   main.MnuAbout.PerformClick()
+                   Assert.Equal("OK", okText)
+                   Assert.False(Global.TELTEFEN.My.MyProject.Forms.K_LOAD.Visible)
+                   Assert.True(main.Visible)
+               End Sub)
+    End Sub
+
+    ''' <summary>A display of its own for programs started by a test, so that no key reaches this test process.</summary>
+    Private Shared ReadOnly Display As String = Start_Display()
+
+    Private Shared Function Start_Display() As String
+        Dim n As Integer = 200
+        Do While File.Exists("/tmp/.X" & n & "-lock")
+            n += 1
+        Loop
+        Dim nr As String = ":" & n
+        Dim x As Process = Process.Start("Xvfb", nr & " -screen 0 1280x1024x24 -nolisten tcp")
+        UI.Pump_Until(Function() File.Exists("/tmp/.X11-unix/X" & nr.Substring(1)), 10000)
+        Dim info As New ProcessStartInfo("openbox") With {.UseShellExecute = False}
+        info.EnvironmentVariables("DISPLAY") = nr
+        Dim wm As Process = Process.Start(info)
+        Threading.Thread.Sleep(1000)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                             wm.Kill()
+                                                             Process.Start("kill", CStr(x.Id)).WaitForExit()
+                                                         End Sub
+        Return nr
+    End Function
+
+    ''' <summary>Runs xdotool on that display and returns what it prints.</summary>
+    Private Shared Function Xdo(ByVal args As String) As String
+        Dim info As New ProcessStartInfo("timeout", "60 xdotool " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("DISPLAY") = Display
+        Dim p As Process = Process.Start(info)
+        Dim out As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return out.Trim
+    End Function
+
+    ''' <summary>The program as the README starts it, from a new program folder of its own.</summary>
+    Private Shared Function Start_Program(ByVal dir As String, ByVal args As String) As Process
+        Dim built As String = AppDomain.CurrentDomain.BaseDirectory
+        For Each f As String In Directory.GetFiles(built)
+            If Not Path.GetFileName(f).StartsWith("xunit") Then File.Copy(f, dir & Path.GetFileName(f))
+        Next
+        Directory.CreateDirectory(dir & "KSEPDAT")
+        Dim info As New ProcessStartInfo("mono", "TELTEFEN.exe " & args) With {.WorkingDirectory = dir.TrimEnd("\"c), .UseShellExecute = False}
+        info.EnvironmentVariables("DISPLAY") = Display
+        Return Process.Start(info)
+    End Function
+
+    ''' <summary>Closes the main window as its close box does and answers "Exit TELTEFEN ?" with OK.</summary>
+    Private Shared Sub Exit_Program(ByVal program As Process)
+        Xdo("search --sync --name ""^ TELTEFEN 7.1$"" windowactivate --sync sleep 2 key alt+F4")
+        Xdo("search --sync --name ""^TELTEFEN$"" windowactivate --sync sleep 1 key Return")
+        program.WaitForExit(30000)
+    End Sub
+
+    <Fact>
+    Public Sub Viewer_mode_shows_the_file_named_on_the_command_line_without_login_and_writes_nothing()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim dir As String = UI.New_Folder(), view As String = UI.New_Folder()
+                   File.Copy(DefPath & DefFile, view & "Viewed.K20")
+                   Dim before As Byte() = File.ReadAllBytes(view & "Viewed.K20")
+                   Dim program As Process = Start_Program(dir, view.TrimEnd("\"c) & "/Viewed.K20")
+                   Assert.NotEqual("", Xdo("search --sync --name ""^ TELTEFEN 7.1$"""))
+                   Exit_Program(program)
+                   Assert.True(program.HasExited)
+                   Assert.Equal(before, File.ReadAllBytes(view & "Viewed.K20"))
+                   Assert.Equal({"Viewed.K20"}, Directory.GetFiles(view).Select(Function(f) Path.GetFileName(f)))
+                   Assert.False(File.Exists(dir & "KeyFile.dat"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_asks_first_and_Cancel_keeps_the_window()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   UI.Answer_MsgBox(DialogResult.Cancel)
+                   main.Close()
+                   Assert.Equal("Exit  TELTEFEN ?", UI.Last_MsgBox)
+                   Assert.True(main.Visible)
+               End Sub)
+    End Sub
 End Class

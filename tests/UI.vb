@@ -76,13 +76,23 @@ Friend Module UI
                      End Sub)
     End Sub
 
-    ''' <summary>Answers the next showing of a file dialog with a file name, as typed and confirmed.</summary>
+    ''' <summary>Answers the next showing of a file dialog with a file name, as typed and confirmed (Nothing: the name it offers).</summary>
     Public Sub Answer_FileDialog(ByVal dialog As FileDialog, ByVal name As String)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         When_Visible(Function() CType(GetType(FileDialog).GetField("form", flags).GetValue(dialog), Form),
                      Sub(f)
-                         CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
+                         If name IsNot Nothing Then CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = name
                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
+                     End Sub)
+    End Sub
+
+    ''' <summary>Answers the next showing of a folder dialog with a folder, as chosen and confirmed.</summary>
+    Public Sub Answer_FolderDialog(ByVal dialog As FolderBrowserDialog, ByVal folder As String)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        When_Visible(Function() CType(GetType(FolderBrowserDialog).GetField("form", flags).GetValue(dialog), Form),
+                     Sub(f)
+                         GetType(FolderBrowserDialog).GetMethod("OnClickOKButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
+                         GetType(FolderBrowserDialog).GetField("selectedPath", flags).SetValue(dialog, folder)
                      End Sub)
     End Sub
 
@@ -120,7 +130,7 @@ Friend Module UI
         Return dir & "\"
     End Function
 
-    ''' <summary>The login as K_MAIN_Load opens it, with dir as the program folder.</summary>
+    ''' <summary>The login as K_MAIN_Load opens it, with dir as the program folder; the main window keeps its file.</summary>
     Public Sub Login(ByVal dir As String)
         show_about = False
         do_start = False
@@ -129,6 +139,9 @@ Friend Module UI
                                                         myPath = dir
                                                         Environment.CurrentDirectory = dir
                                                     End Sub
+        Dim file As String = DefFile, folder As String = DefPath   ' the file the main window has open
         Global.TELTEFEN.My.MyProject.Forms.K_LOAD.ShowDialog()
+        DefFile = file
+        DefPath = folder
     End Sub
 End Module
