@@ -230,7 +230,7 @@ Partial Friend Class K_MAIN
 
                     ' Guards the division. A zero or negative rise leaves t2 unchanged.
                     If dPdt > 0 Then
-                        d_fpt = tz_max - Ktests(ti).tz - (Ty_max / dPdt)
+                        d_fpt = tz_max - Ktests(ti).tz - (1000.0 * Ty_max / dPdt)
                         ' Kept within 0..xmax.
                         If d_fpt > xmax Then d_fpt = xmax
                         If d_fpt < 0.0 Then d_fpt = 0.0

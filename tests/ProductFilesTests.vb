@@ -170,6 +170,8 @@ Public Class ProductFilesTests
                    Assert.Equal("Old dust", Kproduct.Trim)
                    Assert.Equal(1, Kglobal.TestCnt)
                    Assert.Equal(" TELTEFEN6 file, locked", main.lbStatus.Text)
+                   main.TabMain.SelectedTab = main.TabAudit         ' no audit trail for an import
+                   Assert.NotSame(main.TabAudit, main.TabMain.SelectedTab)
                    UI.Answer_FileDialog(main.SaveFileDialog, Nothing)
                    main.MnuSave.PerformClick()
                    Assert.Equal("K030614_i6.K20", DefFile)
@@ -253,9 +255,11 @@ Public Class ProductFilesTests
 
     ''' <summary>Closes the main window as its close box does and answers "Exit TELTEFEN ?" with OK.</summary>
     Private Shared Sub Exit_Program(ByVal program As Process)
-        Xdo("search --sync --name ""^ TELTEFEN 7.1$"" windowactivate --sync sleep 2 key alt+F4")
-        Xdo("search --sync --name ""^TELTEFEN$"" windowactivate --sync sleep 1 key Return")
-        program.WaitForExit(30000)
+        For tries As Integer = 1 To 3
+            Xdo("search --sync --name ""^ TELTEFEN 7.1$"" windowactivate --sync sleep 2 key alt+F4")
+            Xdo("search --sync --name ""^TELTEFEN$"" windowactivate --sync sleep 1 key Return")
+            If program.WaitForExit(10000) Then Exit For
+        Next
     End Sub
 
     <Fact>
@@ -280,6 +284,7 @@ Public Class ProductFilesTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   do_update = False                      ' an update test leaves it set: closing would install without asking
                    UI.Answer_MsgBox(DialogResult.Cancel)
                    main.Close()
                    Assert.Equal("Exit  TELTEFEN ?", UI.Last_MsgBox)

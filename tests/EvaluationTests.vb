@@ -1,0 +1,72 @@
+Public Class EvaluationTests
+
+    ''' <summary>Types text into a cell of the test table, as a user edits it.</summary>
+    Private Shared Sub Edit_Cell(ByVal main As K_MAIN, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
+        main.fgTable.CurrentCell = main.fgTable.Rows(row).Cells(col)
+        main.fgTable.BeginEdit(True)
+        main.fgTable.EditingControl.Text = text
+        main.fgTable.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub Table_series_edit_refuses_10_and_saves_2()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Device.Next_Test()
+                   main.TabMain.SelectedTab = main.TabTable
+                   UI.Pump(200)
+                   Dim row As Integer = main.fgTable.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value IsNot Nothing AndAlso CInt(r.Cells(2).Value) = Kglobal.TestCnt).Index
+                   UI.Answer_MsgBox(DialogResult.OK)
+                   Edit_Cell(main, row, 3, "10")
+                   Assert.Equal("Series = 1 ... 9", UI.Last_MsgBox)
+                   Assert.Equal(1, Ktests(Kglobal.TestCnt).SerieNo)
+                   Edit_Cell(main, row, 3, "2")
+                   Assert.True(K7_File_Read(DefPath & DefFile))
+                   Assert.Equal(2, Ktests(Kglobal.TestCnt).SerieNo)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_line_drawn_with_M_in_part_view_sets_dPdt_and_t2_by_hand()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Device.Next_Test()
+                   main.TabMain.SelectedTab = main.TabCurve
+                   UI.Pump(300)
+                   main.cmdPart.PerformClick()
+                   main.cmdEval_M.PerformClick()
+                   Assert.Equal(3, Ktests(ti).Evaluation)
+                   Dim x1 As Integer = gl(gd) + 0.4! * (gr(gd) - gl(gd)), y1 As Integer = gb(gd) - 0.3! * (gb(gd) - gt(gd))
+                   Dim x2 As Integer = gl(gd) + 0.5! * (gr(gd) - gl(gd)), y2 As Integer = gb(gd) - 0.6! * (gb(gd) - gt(gd))
+                   Dim t1 As Single = XConvert_to_real(x1), t2 As Single = XConvert_to_real(x2)
+                   Dim p1 As Single = YConvert_to_real(y1), p2 As Single = YConvert_to_real(y2)
+                   Dim mouse As Reflection.MethodInfo
+                   For Each ev As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                       mouse = GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       mouse.Invoke(main.CuField, New Object() {New MouseEventArgs(MouseButtons.Left, 1, If(ev = "OnMouseDown", x1, x2), If(ev = "OnMouseDown", y1, y2), 0)})
+                   Next
+                   Dim dPdt As Single = 1000 * (p2 - p1) / (t2 - t1)
+                   Assert.Equal(dPdt, Ktests(ti).dPdt, 0)
+                   ' the tangent reaches 0 bar where the time is taken from the ignition
+                   Assert.Equal(t2 - Ktests(ti).tz - 1000 * p2 / dPdt, Ktests(ti).t2, 1)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_dPdt_trace_choice_is_kept_in_USER_dat()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim before As Boolean = Show_dPdt
+                   main.Chk_dPdt.Checked = Not before
+                   Assert.Equal(Not before, Show_dPdt)
+                   Assert.True(USER_modified)
+                   USER_Write()
+                   Show_dPdt = before
+                   USER_Read()
+                   Assert.Equal(Not before, Show_dPdt)
+               End Sub)
+    End Sub
+End Class
