@@ -1,0 +1,55 @@
+Public Class ToolsTests
+
+    <Fact>
+    Public Sub Extrapolate_gives_Pmax_and_Kmax_at_the_target_energy_and_checks_the_order_of_energies()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim pmax As String = "", kmax As String = ""
+                   UI.WhenShown(Of E_ESTIM)(Sub(f)
+                                                f.Txt_IEL.Text = "100"
+                                                f.Txt_IEH.Text = "1000"
+                                                f.Txt_IEE.Text = "10000"
+                                                f.Txt_PL.Text = "6"
+                                                f.Txt_PH.Text = "8"
+                                                f.Txt_KL.Text = "100"
+                                                f.Txt_KH.Text = "150"
+                                                f.cmdCalculate.PerformClick()
+                                                pmax = f.result_Pmax.Text
+                                                kmax = f.result_Kmax.Text
+                                                f.Txt_IEH.Text = "20000"
+                                                UI.Answer_MsgBox(DialogResult.OK)
+                                                f.cmdCalculate.PerformClick()
+                                                f.Close()
+                                            End Sub)
+                   main.MnuExtrapol.PerformClick()
+                   Assert.Equal((10.0).ToString("##0.0"), pmax)
+                   Assert.Equal("200", kmax)
+                   Assert.Contains("IE maximum, measured  >  extrapolated to  IE", UI.Last_MsgBox)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Calculator_gives_Pmax_at_a_temperature_and_refuses_one_above_300_C()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim result As String = "", refused As String = "", cleared As String = ""
+                   UI.WhenShown(Of K_CCTR)(Sub(f)
+                                               f._Txt_3.Text = "10"
+                                               f._Txt_4.Text = "100"
+                                               f.cmdCalculate.PerformClick()
+                                               result = f.Result.Text
+                                               f._Txt_4.Text = "350"
+                                               f.cmdCalculate.PerformClick()
+                                               refused = If(f.Lbl_Error.Visible, f.Lbl_Error.Text, "")
+                                               cleared = f.Result.Text
+                                               f.Close()
+                                           End Sub)
+                   main.MnuCalculate.PerformClick()
+                   Assert.Equal((8.1).ToString, result)
+                   Assert.Equal("valid only for temperatures:  20 ... 300°C", refused)
+                   Assert.Equal("", cleared)
+               End Sub)
+    End Sub
+End Class
