@@ -219,7 +219,7 @@ Public Class ProductFilesTests
         Loop
         Dim nr As String = ":" & n
         Dim x As Process = Process.Start("Xvfb", nr & " -screen 0 1280x1024x24 -nolisten tcp")
-        UI.Pump_Until(Function() File.Exists("/tmp/.X11-unix/X" & nr.Substring(1)), 10000)
+        Threading.Thread.Sleep(2000)
         Dim info As New ProcessStartInfo("openbox") With {.UseShellExecute = False}
         info.EnvironmentVariables("DISPLAY") = nr
         Dim wm As Process = Process.Start(info)
@@ -257,7 +257,7 @@ Public Class ProductFilesTests
     Private Shared Sub Exit_Program(ByVal program As Process)
         For tries As Integer = 1 To 3
             Xdo("search --sync --name ""^ TELTEFEN 7.1$"" windowactivate --sync sleep 2 key alt+F4")
-            Xdo("search --sync --name ""^TELTEFEN$"" windowactivate --sync sleep 1 key Return")
+            Xdo("search --sync --name ""^TELTEFEN$"" windowactivate --sync sleep 1 keyup alt key Return")   ' alt can stay down after alt+F4
             If program.WaitForExit(10000) Then Exit For
         Next
     End Sub
