@@ -52,4 +52,37 @@ Public Class ToolsTests
                    Assert.Equal("", cleared)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Partial_pressure_2_fills_inert_gas_to_the_oxygen_level_reduces_it_when_the_fuel_share_is_too_high_and_checks_ranges()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim fills As String = "", reduced As String = "", note As String = "", refused As String = ""
+                   UI.WhenShown(Of K_PART)(Sub(f)
+                                               f.Pxe.Text = "0.1"
+                                               f.PiTxt.Text = "1"
+                                               f.PzTxt.Text = "21"
+                                               f.LAir1.Text = "20.8"
+                                               f.LAir2.Text = "20.8"
+                                               f.LO2.Text = "10"
+                                               f.Lgas.Text = "0"
+                                               f.cmdCalculate.PerformClick()
+                                               fills = f.Px_1.Text & " " & f.Px_2.Text & " " & f.Px_3.Text
+                                               f.Lgas.Text = "60"
+                                               f.cmdCalculate.PerformClick()
+                                               reduced = f.LO2.Text
+                                               note = f.lbNote.Text
+                                               f.Pxe.Text = "2"
+                                               f.cmdCalculate.PerformClick()
+                                               refused = f.lbNote.Text
+                                               f.Close()
+                                           End Sub)
+                   main.MnuPP_2.PerformClick()
+                   Assert.Equal(String.Join(" ", {0.1, 0.619, 1.0}.Select(Function(v) v.ToString("#0.000"))), fills)
+                   Assert.Equal(8.32, CDbl(reduced), 3)
+                   Assert.Equal("oxygen concentration reduced !", note)
+                   Assert.Equal("0 <= Pe <= 1 bar (abs.)", refused)
+               End Sub)
+    End Sub
 End Class
