@@ -23,6 +23,7 @@ Public Class ToolsTests
                                                 f.Close()
                                             End Sub)
                    main.MnuExtrapol.PerformClick()
+                   Global.TELTEFEN.My.MyProject.Forms.E_ESTIM = Nothing    ' disposed here, not by the finalizer after the run
                    Assert.Equal((10.0).ToString("##0.0"), pmax)
                    Assert.Equal("200", kmax)
                    Assert.Contains("IE maximum, measured  >  extrapolated to  IE", UI.Last_MsgBox)
@@ -47,6 +48,7 @@ Public Class ToolsTests
                                                f.Close()
                                            End Sub)
                    main.MnuCalculate.PerformClick()
+                   Global.TELTEFEN.My.MyProject.Forms.K_CCTR = Nothing    ' disposed here, not by the finalizer after the run
                    Assert.Equal((8.1).ToString, result)
                    Assert.Equal("valid only for temperatures:  20 ... 300°C", refused)
                    Assert.Equal("", cleared)
@@ -79,6 +81,7 @@ Public Class ToolsTests
                                                f.Close()
                                            End Sub)
                    main.MnuPP_2.PerformClick()
+                   Global.TELTEFEN.My.MyProject.Forms.K_PART = Nothing    ' disposed here, not by the finalizer after the run
                    Assert.Equal(String.Join(" ", {0.1, 0.619, 1.0}.Select(Function(v) v.ToString("#0.000"))), fills)
                    Assert.Equal(8.32, CDbl(reduced), 3)
                    Assert.Equal("oxygen concentration reduced !", note)
