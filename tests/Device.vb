@@ -40,12 +40,14 @@ Friend Class Device
     ''' </summary>
     Public Shared Function Main_Window() As Device
         If Main_Line IsNot Nothing Then
-            ' other tests share the program's modules: its folder, settings and port come back,
-            ' and the file the window has open stays
+            ' other tests share the program's modules: its folder, settings, administrator and
+            ' port come back, and the file the window has open stays
             Dim file As String = DefFile, folder As String = DefPath
             myPath = Main_Line.Folder & "\"
             Environment.CurrentDirectory = Main_Line.Folder
             USER_Read()
+            myUser = allUser.First(Function(u) u.username.Trim = "Ad")
+            Global.TELTEFEN.My.MyProject.Forms.K_MAIN.Refresh_Info()
             DefFile = file
             DefPath = folder
             CommClose()

@@ -209,6 +209,97 @@ Public Class ProductFilesTests
                End Sub)
     End Sub
 
+    ''' <summary>A display of its own for programs started by a test, so that no key reaches this test process.</summary>
+    Private Shared ReadOnly Display As String = Start_Display()
+
+    Private Shared Function Start_Display() As String
+        Dim n As Integer = 200
+        Do While File.Exists("/tmp/.X" & n & "-lock")
+            n += 1
+        Loop
+        Dim nr As String = ":" & n
+        Dim x As Process = Process.Start("Xvfb", nr & " -screen 0 1280x1024x24 -nolisten tcp")
+        Do Until File.Exists("/tmp/.X11-unix/X" & n)
+            Threading.Thread.Sleep(100)
+        Loop
+        Dim info As New ProcessStartInfo("openbox") With {.UseShellExecute = False}
+        info.EnvironmentVariables("DISPLAY") = nr
+        Dim wm As Process = Process.Start(info)
+        Threading.Thread.Sleep(1000)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                             wm.Kill()
+                                                             Process.Start("kill", CStr(x.Id)).WaitForExit()
+                                                         End Sub
+        Return nr
+    End Function
+
+    ''' <summary>Runs xdotool on that display and returns what it prints.</summary>
+    Private Shared Function Xdo(ByVal args As String) As String
+        Dim info As New ProcessStartInfo("timeout", "20 xdotool " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("DISPLAY") = Display
+        Dim p As Process = Process.Start(info)
+        Dim out As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return out.Trim
+    End Function
+
+    ''' <summary>The first window whose title matches, or "" (after up to ms milliseconds).</summary>
+    Private Shared Function Window(ByVal title As String, ByVal ms As Integer) As String
+        Dim till As Date = Now.AddMilliseconds(ms)
+        Do
+            Dim ids As String = Xdo("search --name """ & title & """")
+            If ids <> "" Then Return ids.Split(CChar(vbLf))(0)
+            Threading.Thread.Sleep(200)
+        Loop While Now < till
+        Return ""
+    End Function
+
+    ''' <summary>The program as the README starts it, from a new program folder of its own.</summary>
+    Private Shared Function Start_Program(ByVal dir As String, ByVal args As String) As Process
+        Dim built As String = AppDomain.CurrentDomain.BaseDirectory
+        For Each f As String In Directory.GetFiles(built)
+            If Not Path.GetFileName(f).StartsWith("xunit") Then File.Copy(f, dir & Path.GetFileName(f))
+        Next
+        Directory.CreateDirectory(dir & "KSEPDAT")
+        Dim info As New ProcessStartInfo("mono", "TELTEFEN.exe " & args) With {.WorkingDirectory = dir.TrimEnd("\"c), .UseShellExecute = False}
+        info.EnvironmentVariables("DISPLAY") = Display
+        Return Process.Start(info)
+    End Function
+
+    ''' <summary>Closes the main window as its close box does and answers "Exit TELTEFEN ?" with OK, again until the program has ended.</summary>
+    Private Shared Sub Exit_Program(ByVal program As Process)
+        For tries As Integer = 1 To 10
+            Dim question As String = Window("^TELTEFEN$", 0)
+            If question <> "" Then
+                Xdo("windowactivate --sync " & question & " key --clearmodifiers Return")
+            Else
+                Dim main As String = Window("^ TELTEFEN 7.1$", 0)
+                If main <> "" Then Xdo("windowactivate --sync " & main & " key --clearmodifiers alt+F4")
+            End If
+            If program.WaitForExit(3000) Then Exit For
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Viewer_mode_shows_the_file_named_on_the_command_line_without_login_and_writes_nothing()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim dir As String = UI.New_Folder(), view As String = UI.New_Folder()
+                   File.Copy(DefPath & DefFile, view & "Viewed.K20")
+                   Dim before As Byte() = File.ReadAllBytes(view & "Viewed.K20")
+                   Dim program As Process = Start_Program(dir, view.TrimEnd("\"c) & "/Viewed.K20")
+                   Dim shown As String = Window("^ TELTEFEN 7.1$", 60000)
+                   Exit_Program(program)
+                   Dim ended As Boolean = program.HasExited
+                   If Not ended Then program.Kill()
+                   Assert.NotEqual("", shown)
+                   Assert.True(ended)
+                   Assert.Equal(before, File.ReadAllBytes(view & "Viewed.K20"))
+                   Assert.Equal({"Viewed.K20"}, Directory.GetFiles(view).Select(Function(f) Path.GetFileName(f)))
+                   Assert.False(File.Exists(dir & "KeyFile.dat"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Exit_asks_first_and_Cancel_keeps_the_window()
         UI.Run(Sub()

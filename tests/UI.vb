@@ -67,12 +67,17 @@ Friend Module UI
     ''' <summary>The text of the message box that Answer_MsgBox answered last.</summary>
     Public Last_MsgBox As String = ""
 
-    ''' <summary>Answers the next message box with the given button.</summary>
-    Public Sub Answer_MsgBox(ByVal result As DialogResult)
-        When_Visible(Function() Open_Form(Function(f) f.GetType.Name = "MessageBoxForm"),
+    ''' <summary>Answers the next message boxes, one button each, in order.</summary>
+    Public Sub Answer_MsgBox(ByVal ParamArray results As DialogResult())
+        Answer_MsgBoxes(results, 0, Nothing)
+    End Sub
+
+    Private Sub Answer_MsgBoxes(ByVal results As DialogResult(), ByVal k As Integer, ByVal answered As Form)
+        When_Visible(Function() Open_Form(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso f IsNot answered),
                      Sub(f)
                          Last_MsgBox = CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                         f.DialogResult = result
+                         f.DialogResult = results(k)
+                         If k + 1 < results.Length Then Answer_MsgBoxes(results, k + 1, f)
                      End Sub)
     End Sub
 
