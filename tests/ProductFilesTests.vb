@@ -301,6 +301,35 @@ Public Class ProductFilesTests
     End Sub
 
     <Fact>
+    Public Sub Exit_OK_for_a_logged_in_user_saves_the_moved_window_in_USER_dat_and_ends_the_program()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   ' the administrator's USER.dat, with the interface Simulated, in a new program folder
+                   Dim dir As String = UI.New_Folder(), folder As String = myPath, iface As Integer = InterfaceNo
+                   myPath = dir : InterfaceNo = 0
+                   USER_Write()
+                   myPath = folder : InterfaceNo = iface
+                   Dim before As Byte() = File.ReadAllBytes(dir & "USER.dat")
+                   Dim program As Process = Start_Program(dir, "")
+                   Dim main As String = ""
+                   For tries As Integer = 1 To 30
+                       main = Window("^ TELTEFEN 7.1$", 0)
+                       If main <> "" Then Exit For
+                       Dim login As String = Window("TELTEFEN  7.1$", 0)   ' Return logs in, then Start
+                       If login <> "" Then Xdo("windowactivate --sync " & login & " key --clearmodifiers Return sleep 1 mousemove --window " & login & " 514 170 click 1")
+                       Threading.Thread.Sleep(1000)
+                   Next
+                   If main <> "" Then Xdo("windowmove --sync " & main & " 40 30")
+                   Exit_Program(program)
+                   Dim ended As Boolean = program.HasExited
+                   If Not ended Then program.Kill()
+                   Assert.NotEqual("", main)
+                   Assert.True(ended)
+                   Assert.NotEqual(before, File.ReadAllBytes(dir & "USER.dat"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Exit_asks_first_and_Cancel_keeps_the_window()
         UI.Run(Sub()
                    Device.Main_Window()

@@ -101,6 +101,16 @@ Friend Module UI
                      End Sub)
     End Sub
 
+    ''' <summary>Answers the next showing of a colour, page setup or print dialog: fill sets its fields, then OK.</summary>
+    Public Sub Answer_Dialog(ByVal dialog As CommonDialog, ByVal fill As Action)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        When_Visible(Function() CType(GetType(CommonDialog).GetField("form", flags).GetValue(dialog), Form),
+                     Sub(f)
+                         fill()
+                         dialog.GetType.GetMethod("OnClickOkButton", flags).Invoke(dialog, New Object() {dialog, EventArgs.Empty})
+                     End Sub)
+    End Sub
+
     ''' <summary>Pumps messages until done() or ms have passed.</summary>
     Public Sub Pump_Until(ByVal done As Func(Of Boolean), ByVal ms As Integer)
         Dim till As Date = Now.AddMilliseconds(ms)
