@@ -717,6 +717,9 @@ Partial Friend Class K_MAIN
                 Next Cnt
             End If
             If i > 0 Then
+                ' The current row follows fs too: Mono moves it to the top when the rows are added, and
+                ' raises SelectionChanged again after this rebuild, which reads the current row.
+                .CurrentCell = .Rows(fs).Cells(0)
                 .Rows(fs).Cells(0).Selected = True
                 ' For procedures 0 to 3 the list is shown from the top; a later one is scrolled to
                 ' become the first visible row.

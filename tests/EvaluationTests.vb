@@ -69,4 +69,34 @@ Public Class EvaluationTests
                    Assert.Equal(Not before, Show_dPdt)
                End Sub)
     End Sub
+    Private Shared Sub Click_Row(ByVal grid As DataGridView, ByVal row As Integer)
+        Dim r As Rectangle = grid.GetCellDisplayRectangle(0, row, True)
+        For Each ev As String In {"OnMouseDown", "OnMouseUp"}
+            Dim mouse As Reflection.MethodInfo = GetType(DataGridView).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            mouse.Invoke(grid, New Object() {New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + r.Height \ 2, 0)})
+        Next
+        UI.Pump(200)
+    End Sub
+
+    <Fact>
+    Public Sub Picking_a_procedure_shows_its_results()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   UI.Answer_MsgBox(DialogResult.OK)
+                   UI.Answer_FileDialog(main.SaveFileDialog, "Picked.K20")
+                   main.MnuNew.PerformClick()
+                   Click_Row(main.fgProc, 1)
+                   FilesTests.Simulated_Test()
+                   Dim tested As Short = fs
+                   Click_Row(main.fgProc, 2)
+                   Dim other As Short = fs, otherShown As Boolean = main.pnlPmax.Visible
+                   Click_Row(main.fgProc, 1)
+                   Assert.Equal({1S, 2S, 1S}, {tested, other, fs})
+                   Assert.False(otherShown)
+                   Assert.True(main.pnlPmax.Visible)
+                   Assert.Equal(Format(Kproc(1).Pmax, "###0.0"), main.fgPmax.Rows(0).Cells(1).Value)
+                   Assert.Equal(1, main.fgProc.CurrentRow.Index)
+               End Sub)
+    End Sub
 End Class

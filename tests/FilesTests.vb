@@ -41,6 +41,7 @@ Public Class FilesTests
                                               f.Close()
                                           End Sub)
                    Global.TELTEFEN.My.MyProject.Forms.K_MAIN.cmdPrint.PerformClick()
+                   Global.TELTEFEN.My.MyProject.Forms.K_REP = Nothing
                    Assert.Contains("Maize starch", pages("Frontpage"))
                    Assert.Contains("Pmax:", pages("Frontpage"))
                    Assert.Contains(" " & Format(Ktests(Kglobal.TestCnt).Pex, "#0.0") & " " & vbTab, pages("Tests 1"))

@@ -9,6 +9,7 @@ Public Class ReportTests
                                    f.Close()
                                End Sub)
         Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuShowReport.PerformClick()
+        Global.TELTEFEN.My.MyProject.Forms.K_REP = Nothing    ' disposed here with its dialogs, not by finalizers after the run
     End Sub
 
     Private Shared Sub Shipped_Mask()
