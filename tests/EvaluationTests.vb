@@ -99,4 +99,82 @@ Public Class EvaluationTests
                    Assert.Equal(1, main.fgProc.CurrentRow.Index)
                End Sub)
     End Sub
+    ''' <summary>Two simulated tests in a new product, with the curve tab in front.</summary>
+    Private Shared Function Two_Tests(ByVal main As K_MAIN, ByVal name As String) As Short
+        Device.Main_Window()
+        UI.Answer_MsgBox(DialogResult.OK)
+        UI.Answer_FileDialog(main.SaveFileDialog, name)
+        main.MnuNew.PerformClick()
+        FilesTests.Simulated_Test()
+        FilesTests.Simulated_Test()
+        main.TabMain.SelectedTab = main.TabCurve
+        UI.Pump(300)
+        Return CShort(Kglobal.TestCnt)
+    End Function
+
+    <Fact>
+    Public Sub Previous_curve_and_PgDn_step_through_the_procedure_s_tests()
+        UI.Run(Sub()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim last As Short = Two_Tests(main, "Curves.K20")
+                   Dim shown As Short = ti
+                   main.cmdPreviousCurve.PerformClick()
+                   Dim previous As Short = ti
+                   GetType(K_MAIN).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {New KeyEventArgs(Keys.PageDown)})
+                   Assert.Equal({last, CShort(last - 1), last}, {shown, previous, ti})
+                   Assert.Equal(last, Kproc(fs).TestAct)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_drag_in_overview_sets_the_part_view_and_is_saved()
+        UI.Run(Sub()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Dim last As Short = Two_Tests(main, "Zoom.K20")
+                   main.cmdOver.PerformClick()
+                   Dim x1 As Integer = gl(gd) + 0.2! * (gr(gd) - gl(gd)), y1 As Integer = gb(gd) - 0.1! * (gb(gd) - gt(gd))
+                   Dim x2 As Integer = gl(gd) + 0.6! * (gr(gd) - gl(gd)), y2 As Integer = gb(gd) - 0.7! * (gb(gd) - gt(gd))
+                   Dim zoom As Single() = {XConvert_to_real(x1), XConvert_to_real(x2), YConvert_to_real(y1), YConvert_to_real(y2)}
+                   For Each ev As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                       GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.CuField, New Object() {New MouseEventArgs(MouseButtons.Left, 1, If(ev = "OnMouseDown", x1, x2), If(ev = "OnMouseDown", y1, y2), 0)})
+                   Next
+                   Assert.True(K7_File_Read(DefPath & DefFile))
+                   Assert.Equal(zoom, {Ktests(last).P_Xmin, Ktests(last).P_Xmax, Ktests(last).P_Ymin, Ktests(last).P_Ymax})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Evaluation_buttons_1_2_and_B_take_channel_1_channel_2_or_both_and_save()
+        UI.Run(Sub()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Device.Main_Window()
+                   Device.Next_Test()
+                   main.TabMain.SelectedTab = main.TabCurve
+                   UI.Pump(300)
+                   Dim pex As New List(Of Single)
+                   For Each button As Button In {main.cmdEval_1, main.cmdEval_2, main.cmdEval_B}
+                       button.PerformClick()
+                       pex.Add(Ktests(ti).Pex)
+                   Next
+                   Dim test As Short = ti
+                   Assert.NotEqual(Ktests(test).C1_Pex, Ktests(test).C2_Pex)
+                   Assert.Equal({Ktests(test).C1_Pex, Ktests(test).C2_Pex, (Ktests(test).C1_Pex + Ktests(test).C2_Pex) / 2}, pex)
+                   Assert.True(K7_File_Read(DefPath & DefFile))
+                   Assert.Equal(0, Ktests(test).Evaluation)
+                   Assert.Equal(pex(2), Ktests(test).Pex)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_graph_tab_draws_the_procedure_s_valid_tests()
+        UI.Run(Sub()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   Two_Tests(main, "Graph.K20")
+                   main.TabMain.SelectedTab = main.TabGraph
+                   UI.Pump(300)
+                   Dim marked As Integer = Color.FromArgb(CInt(Kproc(fs).XCol)).ToArgb
+                   Assert.Contains(marked, ExportTests.Colours(main.GrField0.Image))
+                   Assert.Contains(marked, ExportTests.Colours(main.GrField1.Image))
+               End Sub)
+    End Sub
 End Class

@@ -60,7 +60,7 @@ Public Class ExportTests
     End Sub
 
     ''' <summary>The colours of the image the export puts on the clipboard.</summary>
-    Private Shared Function Colours(ByVal image As Image) As HashSet(Of Integer)
+    Friend Shared Function Colours(ByVal image As Image) As HashSet(Of Integer)
         Dim seen As New HashSet(Of Integer), bmp As New Bitmap(image)
         For x As Integer = 0 To bmp.Width - 1 Step 4
             For y As Integer = 0 To bmp.Height - 1 Step 4

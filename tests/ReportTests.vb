@@ -62,9 +62,12 @@ Public Class ReportTests
                               rtf = CType(f.TabControl.TabPages(0).Controls(0), RichTextBox).Rtf
                               copied = Clipboard.GetText(TextDataFormat.Rtf)
                           End Sub)
+                   Dim folder As String = myPath                 ' USER.dat written apart: this one has the interface Simulated
+                   myPath = UI.New_Folder()
                    USER_Write()
                    RepMskCol = 0 : MarginsTop = 0
                    USER_Read()
+                   myPath = folder
                    Assert.Equal(Color.Red.ToArgb, masktext)
                    Assert.Equal(ColorTranslator.ToOle(Color.Red), RepMskCol)
                    Assert.Equal(CInt(25 / 0.254), MarginsTop)
