@@ -9,21 +9,28 @@ Public Class EvaluationTests
     End Sub
 
     <Fact>
-    Public Sub Table_series_edit_refuses_10_and_saves_2()
+    Public Sub Table_edits_refuse_series_10_and_save_series_concentration_comment_and_the_calc_flag()
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
                    Device.Next_Test()
+                   Dim test As Integer = Kglobal.TestCnt
                    main.TabMain.SelectedTab = main.TabTable
                    UI.Pump(200)
-                   Dim row As Integer = main.fgTable.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value IsNot Nothing AndAlso CInt(r.Cells(2).Value) = Kglobal.TestCnt).Index
+                   Dim row As Func(Of Integer) = Function() main.fgTable.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value IsNot Nothing AndAlso CInt(r.Cells(2).Value) = test).Index
                    UI.Answer_MsgBox(DialogResult.OK)
-                   Edit_Cell(main, row, 3, "10")
+                   Edit_Cell(main, row(), 3, "10")
                    Assert.Equal("Series = 1 ... 9", UI.Last_MsgBox)
-                   Assert.Equal(1, Ktests(Kglobal.TestCnt).SerieNo)
-                   Edit_Cell(main, row, 3, "2")
+                   Assert.Equal(1, Ktests(test).SerieNo)
+                   Edit_Cell(main, row(), 3, "2")
+                   Edit_Cell(main, row(), 4, "250")
+                   Edit_Cell(main, row(), 10, "sieved")
+                   GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.fgTable, New Object() {New DataGridViewCellEventArgs(1, row())})
                    Assert.True(K7_File_Read(DefPath & DefFile))
-                   Assert.Equal(2, Ktests(Kglobal.TestCnt).SerieNo)
+                   Assert.Equal(2, Ktests(test).SerieNo)
+                   Assert.Equal(250, Ktests(test).Conc)
+                   Assert.Equal("sieved", Ktests(test).comment.Trim)
+                   Assert.False(Ktests(test).Calculation)
                End Sub)
     End Sub
 
@@ -175,6 +182,24 @@ Public Class EvaluationTests
                    Dim marked As Integer = Color.FromArgb(CInt(Kproc(fs).XCol)).ToArgb
                    Assert.Contains(marked, ExportTests.Colours(main.GrField0.Image))
                    Assert.Contains(marked, ExportTests.Colours(main.GrField1.Image))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_audit_tab_shows_the_file_s_trail_and_users()
+        UI.Run(Sub()
+                   Device.Main_Window()
+                   Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
+                   UI.Answer_MsgBox(DialogResult.OK)
+                   UI.Answer_FileDialog(main.SaveFileDialog, "Audited.K20")
+                   main.MnuNew.PerformClick()
+                   main.TabMain.SelectedTab = main.TabAudit
+                   UI.Pump(300)
+                   Dim trail As String = String.Join("|", main.fgAudit.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(";", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))))
+                   Dim users As String = String.Join("|", main.fgUsers.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(";", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value).Trim))))
+                   Assert.Same(main.TabAudit, main.TabMain.SelectedTab)
+                   Assert.Contains("New file created", trail)
+                   Assert.Contains("Ad;AD;" & GetAuthorizationName(myUser.power), users)
                End Sub)
     End Sub
 End Class
