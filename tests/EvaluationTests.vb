@@ -34,6 +34,13 @@ Public Class EvaluationTests
                End Sub)
     End Sub
 
+    ''' <summary>A drag with the left button from (x1, y1) to (x2, y2), through the control's mouse events.</summary>
+    Private Shared Sub Drag(ByVal field As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
+        For Each ev As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+            GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(field, New Object() {New MouseEventArgs(MouseButtons.Left, 1, If(ev = "OnMouseDown", x1, x2), If(ev = "OnMouseDown", y1, y2), 0)})
+        Next
+    End Sub
+
     <Fact>
     Public Sub A_line_drawn_with_M_in_part_view_sets_dPdt_and_t2_by_hand()
         UI.Run(Sub()
@@ -49,11 +56,7 @@ Public Class EvaluationTests
                    Dim x2 As Integer = gl(gd) + 0.5! * (gr(gd) - gl(gd)), y2 As Integer = gb(gd) - 0.6! * (gb(gd) - gt(gd))
                    Dim t1 As Single = XConvert_to_real(x1), t2 As Single = XConvert_to_real(x2)
                    Dim p1 As Single = YConvert_to_real(y1), p2 As Single = YConvert_to_real(y2)
-                   Dim mouse As Reflection.MethodInfo
-                   For Each ev As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-                       mouse = GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                       mouse.Invoke(main.CuField, New Object() {New MouseEventArgs(MouseButtons.Left, 1, If(ev = "OnMouseDown", x1, x2), If(ev = "OnMouseDown", y1, y2), 0)})
-                   Next
+                   Drag(main.CuField, x1, y1, x2, y2)
                    Dim dPdt As Single = 1000 * (p2 - p1) / (t2 - t1)
                    Assert.Equal(dPdt, Ktests(ti).dPdt, 0)
                    ' the tangent reaches 0 bar where the time is taken from the ignition
@@ -90,9 +93,7 @@ Public Class EvaluationTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   UI.Answer_MsgBox(DialogResult.OK)
-                   UI.Answer_FileDialog(main.SaveFileDialog, "Picked.K20")
-                   main.MnuNew.PerformClick()
+                   ProductFilesTests.New_Product("Picked.K20")
                    Click_Row(main.fgProc, 1)
                    FilesTests.Simulated_Test()
                    Dim tested As Short = fs
@@ -109,9 +110,7 @@ Public Class EvaluationTests
     ''' <summary>Two simulated tests in a new product, with the curve tab in front.</summary>
     Private Shared Function Two_Tests(ByVal main As K_MAIN, ByVal name As String) As Short
         Device.Main_Window()
-        UI.Answer_MsgBox(DialogResult.OK)
-        UI.Answer_FileDialog(main.SaveFileDialog, name)
-        main.MnuNew.PerformClick()
+        ProductFilesTests.New_Product(name)
         FilesTests.Simulated_Test()
         FilesTests.Simulated_Test()
         main.TabMain.SelectedTab = main.TabCurve
@@ -142,9 +141,7 @@ Public Class EvaluationTests
                    Dim x1 As Integer = gl(gd) + 0.2! * (gr(gd) - gl(gd)), y1 As Integer = gb(gd) - 0.1! * (gb(gd) - gt(gd))
                    Dim x2 As Integer = gl(gd) + 0.6! * (gr(gd) - gl(gd)), y2 As Integer = gb(gd) - 0.7! * (gb(gd) - gt(gd))
                    Dim zoom As Single() = {XConvert_to_real(x1), XConvert_to_real(x2), YConvert_to_real(y1), YConvert_to_real(y2)}
-                   For Each ev As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-                       GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.CuField, New Object() {New MouseEventArgs(MouseButtons.Left, 1, If(ev = "OnMouseDown", x1, x2), If(ev = "OnMouseDown", y1, y2), 0)})
-                   Next
+                   Drag(main.CuField, x1, y1, x2, y2)
                    Assert.True(K7_File_Read(DefPath & DefFile))
                    Assert.Equal(zoom, {Ktests(last).P_Xmin, Ktests(last).P_Xmax, Ktests(last).P_Ymin, Ktests(last).P_Ymax})
                End Sub)
@@ -190,9 +187,7 @@ Public Class EvaluationTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   UI.Answer_MsgBox(DialogResult.OK)
-                   UI.Answer_FileDialog(main.SaveFileDialog, "Audited.K20")
-                   main.MnuNew.PerformClick()
+                   ProductFilesTests.New_Product("Audited.K20")
                    main.TabMain.SelectedTab = main.TabAudit
                    UI.Pump(300)
                    Dim trail As String = String.Join("|", main.fgAudit.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(";", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))))

@@ -31,6 +31,13 @@ Public Class ProductFilesTests
         Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuOpenProduct.PerformClick()
     End Sub
 
+    ''' <summary>File > New, a product named name in the product folder.</summary>
+    Friend Shared Sub New_Product(ByVal name As String)
+        UI.Answer_MsgBox(DialogResult.OK)
+        UI.Answer_FileDialog(Global.TELTEFEN.My.MyProject.Forms.K_MAIN.SaveFileDialog, name)
+        Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuNew.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Product_info_is_saved_to_the_file_and_shown_again_after_reopening()
         UI.Run(Sub()
@@ -55,9 +62,7 @@ Public Class ProductFilesTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   UI.Answer_MsgBox(DialogResult.OK)
-                   UI.Answer_FileDialog(main.SaveFileDialog, "Flour.K20")
-                   main.MnuNew.PerformClick()
+                   New_Product("Flour.K20")
                    Assert.Equal("Flour.K20", DefFile)
                    Assert.True(File.Exists(DefPath & "Flour.K20"))
                    Assert.Contains("Flour.K20", main.sbp_Filename.Text)

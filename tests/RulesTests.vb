@@ -4,10 +4,7 @@ Public Class RulesTests
     ''' <summary>A new product; the rules then get tests written into Ktests, and the file is read back afterwards.</summary>
     Private Shared Sub With_Tests(ByVal name As String, ByVal count As Integer, ByVal check As Action)
         Device.Main_Window()
-        Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-        UI.Answer_MsgBox(DialogResult.OK)
-        UI.Answer_FileDialog(main.SaveFileDialog, name)
-        main.MnuNew.PerformClick()
+        ProductFilesTests.New_Product(name)
         Dim vessel As Short = Kequipm.Vessel
         Try
             Kglobal.TestCnt = count

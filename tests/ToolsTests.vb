@@ -184,19 +184,12 @@ Public Class ToolsTests
                                  "?"}, seen)
                End Sub)
     End Sub
-    ''' <summary>File > New, a product named name in the product folder.</summary>
-    Private Shared Sub New_Product(ByVal main As K_MAIN, ByVal name As String)
-        UI.Answer_MsgBox(DialogResult.OK)
-        UI.Answer_FileDialog(main.SaveFileDialog, name)
-        main.MnuNew.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub Procedures_of_the_current_file_changed_and_OK_are_stored_in_the_file()
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   New_Product(main, "Procedures.K20")
+                   ProductFilesTests.New_Product("Procedures.K20")
                    UI.WhenShown(Of K_PROC)(Sub(f)
                                                f.cbotv.Text = "120"
                                                f.XPName.Text = "moisture"
@@ -232,7 +225,7 @@ Public Class ToolsTests
                                            End Sub)
                    main.MnuProcedures_new.PerformClick()
                    Global.TELTEFEN.My.MyProject.Forms.K_PROC = Nothing
-                   New_Product(main, "Fine.K20")
+                   ProductFilesTests.New_Product("Fine.K20")
                    Dim taken As Single = Kproc(fs).tvSet
                    ProcFile = ""
                    ProcFile_Read("")
