@@ -1078,8 +1078,8 @@ Module K_FILE_6
             po = True 'default display Pex and Pm
             ' Pex/Pmax not changed after upgrade 
             If Kequipm.Vessel = 0 Then
-                ' set Pex_Ni and Pm_Ni
-                bs = Kproc(i).IE
+                ' set Pex_Ni and Pm_Ni from the imported energy, converted as for IE below
+                bs = Get_IE_old(Fshort_K6(i).IEmantissa, Fshort_K6(i).IEexponent)
                 ' Case order matters here. IE 50 gives 0.1/0.1, IE 1000 gives 0.5/0.2 and IE 5000
                 ' gives 2.0/0.4. Only vessel 0 uses these steps; every other vessel gets 0.3/0.3.
                 Select Case bs
@@ -1734,7 +1734,8 @@ Module K_FILE_6
             ' Pex/Pmax not changed after upgrade 
             If vessel = 0 Then
 
-                bs = ProcDef(vessel, i).IE
+                ' the imported energy, converted as for IE below
+                bs = Get_IE_old(Fshort_import(i).IEmantissa, Fshort_import(i).IEexponent)
                 Select Case bs
                     Case Is < 100
                         ProcDef(vessel, i).Pex_NI = 0.1

@@ -136,6 +136,7 @@ Friend Class K_LOAD
 				If viewer Then
 					myUser.username = "---"
 					myUser.signature = "---"
+					myUser.password = ""
 					myUser.power = 10
 				Else
 					Call User_management()

@@ -387,7 +387,9 @@ Partial Friend Class K_MAIN
                                 FormLoaded = False
                                 Procedure_Evaluation()
                                 Refresh_Results()
-                                Refresh_Table()
+                                ' The rows are rebuilt once the grid has ended the edit: Enter still
+                                ' moves its current cell after this event.
+                                BeginInvoke(New MethodInvoker(AddressOf Refresh_Table))
                                 Refresh_Screen_Graph()
                                 KeyFile_Update(False, False, False, False, False, False, 0, Edit_Tno, True)
                             End If
@@ -404,7 +406,7 @@ Partial Friend Class K_MAIN
                         FormLoaded = False
                         Procedure_Evaluation()
                         Refresh_Results()
-                        Refresh_Table()
+                        BeginInvoke(New MethodInvoker(AddressOf Refresh_Table))
                         Refresh_Screen_Graph()
                         KeyFile_Update(False, False, False, False, False, False, 0, Edit_Tno, True)
                         FormLoaded = True
@@ -717,6 +719,8 @@ Partial Friend Class K_MAIN
                 Next Cnt
             End If
             If i > 0 Then
+                ' Shown first: Mono moves the current row to the top when the grid is first shown.
+                .Visible = True
                 ' The current row follows fs too: Mono moves it to the top when the rows are added, and
                 ' raises SelectionChanged again after this rebuild, which reads the current row.
                 .CurrentCell = .Rows(fs).Cells(0)
@@ -728,7 +732,6 @@ Partial Friend Class K_MAIN
                 Else
                     .FirstDisplayedScrollingRowIndex = fs
                 End If
-                .Visible = True
             End If
 
             .ResumeLayout()

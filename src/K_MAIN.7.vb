@@ -231,8 +231,8 @@ Partial Friend Class K_MAIN
                     ' Guards the division. A zero or negative rise leaves t2 unchanged.
                     If dPdt > 0 Then
                         d_fpt = tz_max - Ktests(ti).tz - (1000.0 * Ty_max / dPdt)
-                        ' Kept within 0..xmax.
-                        If d_fpt > xmax Then d_fpt = xmax
+                        ' Kept within 0 and the end of the test's own time axis.
+                        If d_fpt > Ktests(ti).O_Xmax Then d_fpt = Ktests(ti).O_Xmax
                         If d_fpt < 0.0 Then d_fpt = 0.0
                         Ktests(ti).t2 = d_fpt
                     End If

@@ -221,6 +221,8 @@ Public Class K_OPEN
                 End If
             Next
             If fSpecFlag = True Then
+                ' The current row follows too, as Open and Enter open the current row.
+                .CurrentCell = .Rows(y).Cells(0)
                 .Rows(y).Cells(0).Selected = True
                 ' Scrolls only when the row lies past the rows that fit. For example, a 516-pixel
                 ' grid with 20-pixel rows fits 25 rows, so row 30 becomes the first shown.

@@ -1,11 +1,12 @@
 Public Class EvaluationTests
 
-    ''' <summary>Types text into a cell of the test table, as a user edits it.</summary>
+    ''' <summary>Types text into a cell of the test table and commits it with Enter, as a user edits it.</summary>
     Private Shared Sub Edit_Cell(ByVal main As K_MAIN, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
         main.fgTable.CurrentCell = main.fgTable.Rows(row).Cells(col)
         main.fgTable.BeginEdit(True)
         main.fgTable.EditingControl.Text = text
-        main.fgTable.EndEdit()
+        GetType(DataGridView).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.fgTable, New Object() {Keys.Enter})
+        UI.Pump(200)
     End Sub
 
     <Fact>
@@ -13,8 +14,10 @@ Public Class EvaluationTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   Device.Next_Test()
-                   Dim test As Integer = Kglobal.TestCnt
+                   For k As Integer = 1 To 3
+                       Device.Next_Test()
+                   Next
+                   Dim test As Integer = Kglobal.TestCnt - 1            ' not the last row: Enter moves on to the next
                    main.TabMain.SelectedTab = main.TabTable
                    UI.Pump(200)
                    Dim row As Func(Of Integer) = Function() main.fgTable.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value IsNot Nothing AndAlso CInt(r.Cells(2).Value) = test).Index
@@ -47,6 +50,7 @@ Public Class EvaluationTests
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
                    Device.Next_Test()
+                   xmax = 0                     ' as in a session without a Next test, on a product opened from disk
                    main.TabMain.SelectedTab = main.TabCurve
                    UI.Pump(300)
                    main.cmdPart.PerformClick()
@@ -104,6 +108,11 @@ Public Class EvaluationTests
                    Assert.False(otherShown)
                    Assert.True(main.pnlPmax.Visible)
                    Assert.Equal(Format(Kproc(1).Pmax, "###0.0"), main.fgPmax.Rows(0).Cells(1).Value)
+                   Assert.Equal(1, main.fgProc.CurrentRow.Index)
+                   ' at a start the list is shown for the first time, its handle made when Show_KeyFile shows it
+                   main.fgProc.Visible = False
+                   GetType(Control).GetMethod("DestroyHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.fgProc, Nothing)
+                   main.Show_KeyFile()
                    Assert.Equal(1, main.fgProc.CurrentRow.Index)
                End Sub)
     End Sub

@@ -17,6 +17,12 @@ Public Class ProductFilesTests
                    Assert.Equal(psw_open, pswSeen)
                    Assert.Contains(DefFile & "=" & Kproduct.Trim, rows)
                    Assert.Contains("lower.k20=" & Kproduct.Trim, rows)
+                   ' Open, with no other choice, opens the last-used file that the list shows, wherever it stands
+                   Dim last As String = rows.Last.Split("="c)(0)
+                   Open_Product(last)
+                   UI.WhenShown(Of K_OPEN)(Sub(f) f.cmdOpen.PerformClick())
+                   Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuOpenProduct.PerformClick()
+                   Assert.Equal(last, DefFile)
                End Sub)
     End Sub
 
@@ -174,6 +180,7 @@ Public Class ProductFilesTests
                    Assert.True(Kglobal.locked)
                    Assert.Equal("Old dust", Kproduct.Trim)
                    Assert.Equal(1, Kglobal.TestCnt)
+                   Assert.Equal({0.1!, 0.1!}, {Kproc(1).Pex_NI, Kproc(1).Pm_NI})   ' no-ignition limits of its energy 0
                    Assert.Equal(" TELTEFEN6 file, locked", main.lbStatus.Text)
                    main.TabMain.SelectedTab = main.TabAudit         ' no audit trail for an import
                    Assert.NotSame(main.TabAudit, main.TabMain.SelectedTab)
@@ -289,9 +296,12 @@ Public Class ProductFilesTests
     Public Sub Viewer_mode_shows_the_file_named_on_the_command_line_without_login_and_writes_nothing()
         UI.Run(Sub()
                    Device.Main_Window()
-                   Dim dir As String = UI.New_Folder(), view As String = UI.New_Folder()
+                   ' a File > New product, viewed from a program folder whose users include its own
+                   New_Product("Viewed.K20")
+                   Dim dir As String = UI.New_Folder(), view As String = UI.New_Folder(), folder As String = myPath
+                   myPath = dir : USER_Write() : myPath = folder
                    File.Copy(DefPath & DefFile, view & "Viewed.K20")
-                   Dim before As Byte() = File.ReadAllBytes(view & "Viewed.K20")
+                   Dim before As Byte() = File.ReadAllBytes(view & "Viewed.K20"), users As Byte() = File.ReadAllBytes(dir & "USER.dat")
                    Dim program As Process = Start_Program(dir, view.TrimEnd("\"c) & "/Viewed.K20")
                    Dim shown As String = Window("^ TELTEFEN 7.1$", 60000)
                    Exit_Program(program)
@@ -299,9 +309,11 @@ Public Class ProductFilesTests
                    If Not ended Then program.Kill()
                    Assert.NotEqual("", shown)
                    Assert.True(ended)
+                   Assert.Equal(0, program.ExitCode)
                    Assert.Equal(before, File.ReadAllBytes(view & "Viewed.K20"))
                    Assert.Equal({"Viewed.K20"}, Directory.GetFiles(view).Select(Function(f) Path.GetFileName(f)))
                    Assert.False(File.Exists(dir & "KeyFile.dat"))
+                   Assert.Equal(users, File.ReadAllBytes(dir & "USER.dat"))
                End Sub)
     End Sub
 

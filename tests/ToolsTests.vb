@@ -250,13 +250,16 @@ Public Class ToolsTests
                        w.Write(Text.Encoding.ASCII.GetBytes(If(p = 1, "Indices", "").PadRight(80) & "Lab 6".PadRight(20)))
                    Next
                    w.Close()
-                   Dim names As New List(Of String), tv As String = "", status As String = ""
+                   Dim names As New List(Of String), tv As String = "", status As String = "", noIgnition As String = ""
                    UI.WhenShown(Of K_PROC)(Sub(f)
+                                               UI.Answer_MsgBox(DialogResult.Yes)
+                                               f.cmdDefault.PerformClick()                 ' energies of 2 kJ and more: other limits
                                                UI.Answer_MsgBox(DialogResult.Yes, DialogResult.OK)
                                                UI.Answer_FileDialog(main.SaveFileDialog, myPath.TrimEnd("\"c) & "/proc_functdef.dat")
                                                f.MnuImport.PerformClick()
                                                names.AddRange(f.cboProc.Items.Cast(Of String))
                                                tv = f.cbotv.Text.Trim
+                                               noIgnition = f.cboNI_Pex.Text.Trim & "/" & f.cboNI_Pm.Text.Trim
                                                status = f.sbp_Filename.Text
                                                f.Close()
                                            End Sub)
@@ -267,6 +270,7 @@ Public Class ToolsTests
                    Assert.Equal("FUNCTDEF.USR importet  ...   ", UI.Last_MsgBox)
                    Assert.Equal("Indices", names(1))
                    Assert.Equal("70", tv)
+                   Assert.Equal("0.1/0.1", noIgnition)                           ' the imported energy 0, below 100 J
                    Assert.Equal(" proc_functdef.dat ", status)
                    Assert.True(File.Exists(myPath & "proc_functdef.dat"))
                End Sub)
