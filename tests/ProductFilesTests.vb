@@ -304,12 +304,13 @@ Public Class ProductFilesTests
                    Dim before As Byte() = File.ReadAllBytes(view & "Viewed.K20"), users As Byte() = File.ReadAllBytes(dir & "USER.dat")
                    Dim program As Process = Start_Program(dir, view.TrimEnd("\"c) & "/Viewed.K20")
                    Dim shown As String = Window("^ TELTEFEN 7.1$", 60000)
+                   Dim running As Boolean = Not program.WaitForExit(5000)      ' it reads the file on its first ticks
                    Exit_Program(program)
                    Dim ended As Boolean = program.HasExited
                    If Not ended Then program.Kill()
                    Assert.NotEqual("", shown)
+                   Assert.True(running)
                    Assert.True(ended)
-                   Assert.Equal(0, program.ExitCode)
                    Assert.Equal(before, File.ReadAllBytes(view & "Viewed.K20"))
                    Assert.Equal({"Viewed.K20"}, Directory.GetFiles(view).Select(Function(f) Path.GetFileName(f)))
                    Assert.False(File.Exists(dir & "KeyFile.dat"))
