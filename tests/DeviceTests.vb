@@ -106,12 +106,27 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub Controller_setup_runs_the_memory_tests_and_reads_the_record()
+    Public Sub Controller_setup_runs_the_memory_tests_reads_the_record_and_writes_a_check()
         UI.Run(Sub()
                    Device.Main_Window()
-                   Dim seen As String = ""
-                   Dialog(Of K_SETUP)(130, Function(f) f.txtUnit.Text <> "", Sub(f) seen = f.lb_RAM.Text & "/" & f.lb_EPROM.Text & "/" & f.lb_version.Text & "/" & f.txtSerial.Text & "/" & f.txtUnit.Text)
+                   Dim seen As String = "", setup As String = "", check As String = ""
+                   UI.Last_MsgBox = ""
+                   Dialog(Of K_SETUP)(130, Function(f) f.txtUnit.Text <> "", Sub(f)
+                                                                             seen = f.lb_RAM.Text & "/" & f.lb_EPROM.Text & "/" & f.lb_version.Text & "/" & f.txtSerial.Text & "/" & f.txtUnit.Text
+                                                                             setup = f.txtDate_setup.Text & " " & f.txtName_setup.Text
+                                                                             f.cmd_now_check.PerformClick()
+                                                                             f.txtName_check.Text = "ad"
+                                                                             UI.Answer_MsgBox(DialogResult.OK)
+                                                                             f.cmd_Update.PerformClick()
+                                                                             UI.Pump_Until(Function() UI.Last_MsgBox <> "", 30000)
+                                                                             If f.cmd_Update.Visible Then UI.Answer_MsgBox(DialogResult.Yes)   ' refused: quit anyway
+                                                                         End Sub)
+                   Global.TELTEFEN.My.MyProject.Forms.K_SETUP = Nothing
+                   Dialog(Of K_SETUP)(130, Function(f) f.txtName_check.Text <> "", Sub(f) check = f.txtDate_check.Text & " " & f.txtName_check.Text)
                    Assert.Equal("passed/passed/120/120345/7", seen)
+                   Assert.Equal(Format(#6/9/2015#, "Short Date") & " BM", setup)   ' the maker's first setup
+                   Assert.Equal("Data written ...", UI.Last_MsgBox)
+                   Assert.Equal(Format(Today, "Short Date") & " AD", check)
                End Sub)
     End Sub
 

@@ -13,6 +13,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End If
             ' a numeric string is formatted as its number
             If TypeOf Expression Is String AndAlso IsNumeric(Expression) Then Expression = CDbl(Expression)
+            ' a number given a named date or time format is a date serial, as in VB6
+            If IsNumeric(Expression) AndAlso Regex.IsMatch(Style, "^(general|long|medium|short) (date|time)$", RegexOptions.IgnoreCase) Then Expression = Date.FromOADate(CDbl(Expression))
             ' "E-#0": the exponent takes as many digits as it needs
             Style = Regex.Replace(Style, "([Ee][+-])#+", "$1")
             Dim text As String = Strings.Format(Expression, Style)

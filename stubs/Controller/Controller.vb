@@ -9,7 +9,8 @@
 ' Values are 16-bit two's complement. Nothing is sent unasked.
 ' It models one pressure-time curve per test (K0 = 1 for the 20-l sphere, 21 for the 1 m3 vessel,
 ' ignition delay T0 in 5 counts per ms) and derives every result register from it, the pressure
-' amplifier (V0 run/hold, V1/V2, W1/W2, offsets J1/J2, test DAC U1) and the RAM and EPROM tests.
+' amplifier (V0 run/hold, V1/V2, W1/W2, offsets J1/J2, test DAC U1), the RAM and EPROM tests and
+' the quality record (X5..X7, Y0..Y6), which holds the maker's first setup.
 ' Arguments: the device, then optional --pex=<bar> (0: the dust does not ignite), --t1=<ms> (the
 ' combustion time) and --faulty (an amplifier with a large offset and a wrong gain).
 Module Controller
@@ -39,6 +40,7 @@ Module Controller
         SetReg("L", 5, 10000) : SetReg("L", 6, 3048) : SetReg("L", 7, 3048)
         SetReg("U", 1, 2000)
         SetReg("X", 5, 12) : SetReg("X", 6, 345) : SetReg("X", 7, 7)
+        SetReg("Y", 0, 906) : SetReg("Y", 1, 15) : SetReg("Y", 2, 6677)   ' the maker's first setup: 09.06.15 by BM
         SetReg("Z", 1, &H120)      ' firmware
         SetReg("S", 0, 200) : SetReg("S", 3, 75)
 
