@@ -1077,9 +1077,11 @@ Module K_FILE_6
             ' Added a lot defaults to K_FILE.Kproc_records
             po = True 'default display Pex and Pm
             ' Pex/Pmax not changed after upgrade 
+            ' translate old IE to IgnSource and IE to and add to Kproc_Record
+            Kproc(i).IE = Get_IE_old(Fshort_K6(i).IEmantissa, Fshort_K6(i).IEexponent)
             If Kequipm.Vessel = 0 Then
-                ' set Pex_Ni and Pm_Ni from the imported energy, converted as for IE below
-                bs = Get_IE_old(Fshort_K6(i).IEmantissa, Fshort_K6(i).IEexponent)
+                ' set Pex_Ni and Pm_Ni
+                bs = Kproc(i).IE
                 ' Case order matters here. IE 50 gives 0.1/0.1, IE 1000 gives 0.5/0.2 and IE 5000
                 ' gives 2.0/0.4. Only vessel 0 uses these steps; every other vessel gets 0.3/0.3.
                 Select Case bs
@@ -1103,8 +1105,6 @@ Module K_FILE_6
             Kproc(i).TestAct = Fshort_K6(i).TestAct
             Kproc(i).SerieAct = Fshort_K6(i).SerieAct
             Kproc(i).tvSet = Fshort_K6(i).tvSet
-            ' translate old IE to IgnSource and IE to and add to Kproc_Record
-            Kproc(i).IE = Get_IE_old(Fshort_K6(i).IEmantissa, Fshort_K6(i).IEexponent)
             Kproc(i).IgnSource = Fshort_K6(i).IgnSource
             Kproc(i).XPar = Fshort_K6(i).XPar ' relative humidy
             Kproc(i).Conc = Fshort_K6(i).Conc
@@ -1732,10 +1732,12 @@ Module K_FILE_6
             ' Added a lot defaults to K_FILE.Kproc_records
             po = True 'default display Pex and Pm
             ' Pex/Pmax not changed after upgrade 
+            ' translate old IE to new ProcDef(vessel, i).IE
+
+            ProcDef(vessel, i).IE = Get_IE_old(Fshort_import(i).IEmantissa, Fshort_import(i).IEexponent)
             If vessel = 0 Then
 
-                ' the imported energy, converted as for IE below
-                bs = Get_IE_old(Fshort_import(i).IEmantissa, Fshort_import(i).IEexponent)
+                bs = ProcDef(vessel, i).IE
                 Select Case bs
                     Case Is < 100
                         ProcDef(vessel, i).Pex_NI = 0.1
@@ -1754,9 +1756,6 @@ Module K_FILE_6
             End If
 
             ProcDef(vessel, i).tvSet = Fshort_import(i).tvSet
-            ' translate old IE to new ProcDef(vessel, i).IE
-
-            ProcDef(vessel, i).IE = Get_IE_old(Fshort_import(i).IEmantissa, Fshort_import(i).IEexponent)
             bs = ProcDef(vessel, i).IE
             ' The ignition source follows the converted energy: 0 gives 0, up to 10 gives 3 and
             ' above 10 gives 1. For example, IE 5 gives 3 and IE 1000 gives 1.
