@@ -376,7 +376,7 @@ Partial Friend Class K_MAIN
                         sht = GetShort(str)
                         ' An out-of-range series is rejected and the cell is reset to the stored
                         ' SerieNo.
-                        If sht < 0 Or sht > 9 Then
+                        If sht < 1 Or sht > 9 Then
                             MsgBox("Series = 1 ... 9", MsgBoxStyle.Information, "Check:")
                             fgTable.Rows.Item(Edit_Row).Cells(3).Value = CStr(Ktests(Edit_Tno).SerieNo)
                         Else

@@ -220,6 +220,8 @@ Public Class K_OPEN
                     If Not file2open Is Nothing Then file2open.Close()
                 End If
             Next
+            ' Shown first: Mono moves the current row to the top when the grid is first shown.
+            .Visible = True
             If fSpecFlag = True Then
                 ' The current row follows too, as Open and Enter open the current row.
                 .CurrentCell = .Rows(y).Cells(0)
@@ -231,7 +233,6 @@ Public Class K_OPEN
                 End If
             End If
             .ResumeLayout()
-            .Visible = True
         End With
     End Sub
 

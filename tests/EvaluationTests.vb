@@ -10,7 +10,7 @@ Public Class EvaluationTests
     End Sub
 
     <Fact>
-    Public Sub Table_edits_refuse_series_10_and_save_series_concentration_comment_and_the_calc_flag()
+    Public Sub Table_edits_refuse_series_10_and_0_and_save_series_concentration_comment_and_the_calc_flag()
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
@@ -21,10 +21,13 @@ Public Class EvaluationTests
                    main.TabMain.SelectedTab = main.TabTable
                    UI.Pump(200)
                    Dim row As Func(Of Integer) = Function() main.fgTable.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value IsNot Nothing AndAlso CInt(r.Cells(2).Value) = test).Index
-                   UI.Answer_MsgBox(DialogResult.OK)
-                   Edit_Cell(main, row(), 3, "10")
-                   Assert.Equal("Series = 1 ... 9", UI.Last_MsgBox)
-                   Assert.Equal(1, Ktests(test).SerieNo)
+                   For Each refused As String In {"10", "0"}
+                       UI.Last_MsgBox = ""
+                       UI.Answer_MsgBox(DialogResult.OK)
+                       Edit_Cell(main, row(), 3, refused)
+                       Assert.Equal("Series = 1 ... 9", UI.Last_MsgBox)
+                       Assert.Equal(1, Ktests(test).SerieNo)
+                   Next
                    Edit_Cell(main, row(), 3, "2")
                    Edit_Cell(main, row(), 4, "250")
                    Edit_Cell(main, row(), 10, "sieved")

@@ -20,6 +20,7 @@ Public Class ProductFilesTests
                    ' Open, with no other choice, opens the last-used file that the list shows, wherever it stands
                    Dim last As String = rows.Last.Split("="c)(0)
                    Open_Product(last)
+                   Global.TELTEFEN.My.MyProject.Forms.K_OPEN = Nothing    ' a new list, as at the first opening after a start
                    UI.WhenShown(Of K_OPEN)(Sub(f) f.cmdOpen.PerformClick())
                    Global.TELTEFEN.My.MyProject.Forms.K_MAIN.MnuOpenProduct.PerformClick()
                    Assert.Equal(last, DefFile)
