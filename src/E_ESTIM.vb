@@ -78,9 +78,9 @@ Friend Class E_ESTIM
 		If (IEH > 10000) Then aux = "IE maximum, measured" & "  /  " & LbIE.Text & "  > 10000 J"
 		If (IEE > 10000) Then aux = "extrapolated to " & " IE" & "  /  " & LbIE.Text & "  > 10000 J"
 		
-		' With the range checks above, this keeps IEL <= IEH <= IEE within 100..10000 J, so every
+		' With the range checks above, this keeps IEL < IEH <= IEE within 100..10000 J, so every
 		' log is positive and IEE lies at or beyond IEH.
-		If (IEL > IEH) Then aux = "IE minimum, measured" & "  >  " & "IE maximum, measured" '20150414
+		If (IEL >= IEH) Then aux = "IE minimum, measured" & "  >=  " & "IE maximum, measured" '20150414
 		If (IEH > IEE) Then aux = "IE maximum, measured" & "  >  " & "extrapolated to " & " IE" '20150414
 		
 		If (PL < 1) Then aux = "IE minimum, measured" & "  /  " & LbPmax.Text & "  < 1 bar"
