@@ -435,10 +435,6 @@ Friend Class K_CCTR
         cbo_convert.Items.Add("  bar  ->  psi")
         cbo_convert.Items.Add("  Pa   ->  psi")
 
-        ' The default selection is psi to mbar. Setting this raises SelectedIndexChanged, which
-        ' runs Convert.
-        cbo_convert.SelectedIndex = 8
-
         fact(1) = 0.3048
         fact(2) = 0.09290304
         fact(3) = 0.02831685
@@ -449,6 +445,10 @@ Friend Class K_CCTR
         fact(8) = 68.94757
         fact(9) = 0.06894757
         fact(10) = 6894.757
+
+        ' The default selection is psi to mbar. Setting this raises SelectedIndexChanged, which
+        ' runs Convert.
+        cbo_convert.SelectedIndex = 8
 
 		Exit Sub
 	End Sub
