@@ -135,7 +135,7 @@ Friend Partial Class K_COM
                             Rfail = Rfail + 1
                             lb_is.Text = Stuff(Hex(vw), 4)
                             lb_is.Visible = True
-                            lb_should.Text = Stuff(Hex(prevRndNum), 4)
+                            lb_should.Text = Stuff(Hex(RndNum), 4)
                             lb_should.Visible = True
                             passed = False
                         Else
