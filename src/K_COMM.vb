@@ -296,7 +296,7 @@ Module K_COMM
         Dim name As String
         On Error Resume Next
         CmdChar = vx
-        ndx = n
+        ndx = 0
 
         ' G to V map to V with a base 16 apart and W to Z map to P; for example vx "H" with n 3
         ' gives V and index 19, sent as IntegerToHex(19).
@@ -498,7 +498,7 @@ Module K_COMM
 
         On Error Resume Next
         CmdChar = vx
-        ndx = n
+        ndx = 0
 
         Select Case vx
             Case "G" : CmdChar = "V" : ndx = 0
