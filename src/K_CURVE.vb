@@ -410,7 +410,7 @@ Module K_CURVE
 		fg.Rows.Add(8)
 
 		' Rows 1 and 2 are Pm and dP/dt; their value column is bold.
-		For i = 0 To 6
+		For i = 0 To 7
 			fg.Rows(i).Height = fg.ColumnHeadersHeight
 			fg.Rows(i).Cells(0).Style = Style_empty_left
 			If i = 1 Or i = 2 Then
