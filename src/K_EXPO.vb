@@ -269,6 +269,7 @@ Friend Class K_EXPO
         ret = False
         '
         On Error Resume Next
+        Err.Clear()
         '
         Get_Codes()
         '
@@ -339,6 +340,11 @@ Friend Class K_EXPO
                 ret = True
                 '
         End Select
+        '
+        If Err.Number <> 0 Then
+            ret = False
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        End If
         '
         If ret Then
             '
