@@ -1263,6 +1263,8 @@ Module K_FILE
         Dim caller_File_1 As String = Kinfo(1)
         Dim caller_File_2 As String = Kinfo(2)
         Dim caller_saved_as As Boolean = Kglobal.saved_as
+        Dim caller_Kglobal As Kglobal_RecordType = Kglobal
+        Dim caller_Kuser() As Kuser_Record = CType(Kuser.Clone(), Kuser_Record())
         Dim ee As String = ""
         Dim Done As Boolean
         Dim caller_ledit As Boolean = False
@@ -1436,10 +1438,12 @@ Module K_FILE
                             Kglobal.saved_as = caller_saved_as
                             Kinfo(1) = caller_File_1
                             Kinfo(2) = caller_File_2
-                            ' Restore step: the global record and info texts are rewritten with
-                            ' the old name, without a copy, so the keyfile matches the product
-                            ' file still in use.
-                            KeyFile_Update(True, False, True, False, False, False, 0, 0, False)
+                            Kglobal = caller_Kglobal
+                            Array.Copy(caller_Kuser, Kuser, Kuser.Length)
+                            ' Restore step: the global record, users and info texts are rewritten
+                            ' with the old name, without a copy, so the keyfile matches the
+                            ' product file still in use.
+                            KeyFile_Update(True, True, True, False, False, False, 0, 0, False)
                         End If
                         ' The audit view, the user settings flag and the keyfile display are
                         ' refreshed whether or not the write succeeded.
@@ -1452,6 +1456,8 @@ Module K_FILE
                         DefPath = caller_DefPath
                         K_GBL.DefPathFile = caller_DefPathFile
                     End If
+                Else
+                    DefFile = caller_DefFile
                 End If
             End With
         Catch ex As Exception
@@ -1544,7 +1550,7 @@ Module K_FILE
                 K_GBL.file_modi = False
                 ' The copy overwrites DefPath & DefFile with the whole keyfile and creates the
                 ' file if needed.
-                If do_copy Then Call KeyFile_Copy(DefFile, DefPath, True)
+                If do_copy And Not Kglobal.is_upgrade Then KeyFile_Update = KeyFile_Copy(DefFile, DefPath, True)
             End If
         End If
     End Function
@@ -1592,6 +1598,7 @@ Module K_FILE
         ' closed before the new stream is created.
         If Ifs IsNot Nothing Then Ifs.Close()
 
+        Err.Clear()
         If Not write Then
             If Not IO.File.Exists(myPathFile) Then Exit Function
             'Warning: there are old files saved with filesize less than 320kb
@@ -1601,12 +1608,13 @@ Module K_FILE
             ' file outside that range is not opened and the caller gets False.
             If myFileInfo.Length < 64000 Then Exit Function
             If myFileInfo.Length > 320000 Then Exit Function
-            Ifs = New IO.FileStream(myPathFile, IO.FileMode.Open)
+            Ifs = New IO.FileStream(myPathFile, IO.FileMode.Open, IO.FileAccess.Read)
         Else
             ' Opening for writing keeps the existing file without truncating it. KeyFile_Update
             ' relies on this to change single sections and leave the rest as stored.
             Ifs = New IO.FileStream(myPathFile, IO.FileMode.OpenOrCreate)
         End If
+        If Err.Number <> 0 Then Exit Function
 
         Ir = New IO.BinaryReader(Ifs)
         Iw = New IO.BinaryWriter(Ifs)
@@ -2344,7 +2352,7 @@ Module K_FILE
                 If Ir IsNot Nothing Then Ir.Close()
                 If Iw IsNot Nothing Then Iw.Close()
                 If Ifs IsNot Nothing Then Ifs.Close()
-                Ifs = New IO.FileStream(myPathFile, IO.FileMode.Open)
+                Ifs = New IO.FileStream(myPathFile, IO.FileMode.Open, IO.FileAccess.Read)
                 Ir = New IO.BinaryReader(Ifs)
 
                 K_GBL.FailNo = 0
@@ -3328,8 +3336,10 @@ Module K_FILE
             Iw = New IO.BinaryWriter(Ifs)
 
             ' Structure assignment copies the fields, but pressure_1 and pressure_2 are arrays, so
-            ' both records then refer to the same arrays.
+            ' they are copied as well and the simulation curve keeps its own data.
             SimCurve(SimCurve_index) = Ktests(Ktests_index)
+            If Ktests(Ktests_index).pressure_1 IsNot Nothing Then SimCurve(SimCurve_index).pressure_1 = CType(Ktests(Ktests_index).pressure_1.Clone(), Short())
+            If Ktests(Ktests_index).pressure_2 IsNot Nothing Then SimCurve(SimCurve_index).pressure_2 = CType(Ktests(Ktests_index).pressure_2.Clone(), Short())
 
             Record_SimCurve(SimCurve_index, True)
 
