@@ -340,9 +340,8 @@ Module K_FILE_6
         If Iw IsNot Nothing Then Iw.Close()
         If Ifs IsNot Nothing Then Ifs.Close()
 
-        ' This constructor opens the file for reading and writing, so a read-only file fails here
-        ' and ends in the message below.
-        Ifs = New System.IO.FileStream(myPathFile, IO.FileMode.Open)
+        ' The file is opened for reading only, so a read-only file can be loaded as well.
+        Ifs = New System.IO.FileStream(myPathFile, IO.FileMode.Open, IO.FileAccess.Read)
         Ir = New System.IO.BinaryReader(Ifs)
         ' Counts 100-byte units, so a full 14500-byte file gives 145.
         K_GBL.maxrec = CInt(Ifs.Length \ 100)
@@ -389,7 +388,7 @@ Module K_FILE_6
                 K_GBL.K6_with_curve = True
                 If Ir IsNot Nothing Then Ir.Close()
                 If Ifs IsNot Nothing Then Ifs.Close()
-                Ifs = New System.IO.FileStream(myPathFileC, IO.FileMode.Open)
+                Ifs = New System.IO.FileStream(myPathFileC, IO.FileMode.Open, IO.FileAccess.Read)
                 Ir = New System.IO.BinaryReader(Ifs)
                 ' Here maxrec counts bytes, not the 100-byte units used above.
                 K_GBL.maxrec = CInt(Ifs.Length)
@@ -410,8 +409,10 @@ Module K_FILE_6
             ' find the K_FILE and upgrade to K7
             ' K_FILE.Kglobal is already initialized ! 
             '
-            K6_Upgrade(myPathFile)
-            K6_File_Read = True
+            If K_GBL.FailNo = 0 Then
+                K6_Upgrade(myPathFile)
+                K6_File_Read = True
+            End If
         Else
             MsgBox("Unexpected error " & ControlChars.CrLf & ControlChars.CrLf & K_GBL.FailText, _
                 MsgBoxStyle.Exclamation, "K6_File_Read")
@@ -750,11 +751,11 @@ Module K_FILE_6
                 PRec_K6(1, TestCurve, i).pressure = Ir.ReadInt16()
             Next
             ' set manual XParType and Max
-            If ResI_K6(1).Revision <> 1 Then ResB_K6(1).TestNo = 0 ' invalid block + 3.5Kbyte unused 
-            If K_file = True Then FuncNo = ResB_K6(1).TestNo
-            If ResB_K6(1).XParType < 2 Then ' cxIginition source = time-test
-                ResB_K6(1).XParType = 2 ' % fixed
-                ResB_K6(1).XParMax = 21 '2 1/2 of the 500 pressure values of a test
+            If ResI_K6(TestCurve).Revision <> 1 Then ResB_K6(TestCurve).TestNo = 0 ' invalid block + 3.5Kbyte unused 
+            If K_file = True Then FuncNo = ResB_K6(TestCurve).TestNo
+            If ResB_K6(TestCurve).XParType < 2 Then ' cxIginition source = time-test
+                ResB_K6(TestCurve).XParType = 2 ' % fixed
+                ResB_K6(TestCurve).XParMax = 21 '2 1/2 of the 500 pressure values of a test
                 ptemp = "  O2    %    "
             End If
             ' Item is non-zero at this point. Any positive test number also becomes the CPointer
@@ -1445,7 +1446,7 @@ Module K_FILE_6
                     If count > k Then Exit For ' fill the rest with " "
                     ' Asc uses the ANSI code page, the inverse of Chr in Read_String.
                     Bytes(count - 1) = Asc(Mid(myString, count, 1))
-                    If Bytes(count - 1) = 0 Then Bytes(count) = Byte0
+                    If Bytes(count - 1) = 0 Then Bytes(count - 1) = Byte0
                 Next
             End If
             ' Writes exactly maxlen bytes; the array has one spare element that is never written.
@@ -1468,8 +1469,8 @@ Module K_FILE_6
         ' open K6 data file to copy the function definitions to actual environment
         ProcFile_Import_Dialog = False
         ' Returns True only when the user agrees and a file of exactly 2100 bytes is found and
-        ' read without error. Any exception ends in the empty Catch and returns False without a
-        ' message.
+        ' read without error. Any exception ends in the Catch, which shows a message and returns
+        ' False.
         Try
             Err.Clear()
             K_GBL.FailNo = 0
@@ -1523,9 +1524,9 @@ Module K_FILE_6
             If Iw IsNot Nothing Then Iw.Close()
             If Ifs IsNot Nothing Then Ifs.Close()
 
-            ' An open failure throws into the empty Catch below and returns False without a
-            ' message.
-            Ifs = New System.IO.FileStream(myfile, IO.FileMode.Open)
+            ' An open failure throws into the Catch below, which shows a message and returns
+            ' False.
+            Ifs = New System.IO.FileStream(myfile, IO.FileMode.Open, IO.FileAccess.Read)
             Ir = New System.IO.BinaryReader(Ifs)
             K_GBL.FailNo = Err.Number ' save Error-number for a short time
             K_GBL.FailText = ErrorToString()
@@ -1559,6 +1560,10 @@ Module K_FILE_6
             If Ir IsNot Nothing Then Ir.Close()
             If Ifs IsNot Nothing Then Ifs.Close()
         Catch e As Exception
+            If Ir IsNot Nothing Then Ir.Close()
+            If Ifs IsNot Nothing Then Ifs.Close()
+            MsgBox("Unexpected error " & ControlChars.CrLf & ControlChars.CrLf & e.Message, _
+                MsgBoxStyle.Exclamation, "K6_ProcFile_Import_Dialog")
         End Try
     End Function
 
