@@ -547,7 +547,7 @@ Module K_GBL
 
             ' c now equals the number of records actually read, not the stored count.
             For i = 1 To c
-                If update_c_found And ldFile(i).Filename.Contains("Update_c.exe") Then
+                If ldFile(i).Filename.Contains("Update_c.exe") Then
                     myFile(1).Filename = ldFile(i).Filename
                     myFile(1).ActVer = ldFile(i).ActVer
                     myFile(1).PreVer = ldFile(i).PreVer
