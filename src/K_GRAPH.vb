@@ -446,10 +446,12 @@ Y_Found:
 					gszf(gd) = Graph_Grf(gd, dest).MeasureString(ytext, gFont(gd))
 					' Centers the label text on its tick.
 					tInt = xpos - (gszf(gd).Width / 2)
-					Graph_Grf(gd, dest).DrawLine(System.Drawing.Pens.Silver, xpos, ggt(gd), xpos, ggb(gd))
-					Graph_Grf(gd, dest).DrawLine(System.Drawing.Pens.Black, xpos, ggb(gd), xpos, ggb(gd) + gYunit(gd))
-					Graph_Grf(gd, dest).DrawString(ytext, gFont(gd), System.Drawing.Brushes.Black, tInt, ggb(gd) + 2 * gYunit(gd))
-					Xpl_Old = tInt + gszf(gd).Width + gXunit(gd)
+					If tInt > Xpl_Old Then
+						Graph_Grf(gd, dest).DrawLine(System.Drawing.Pens.Silver, xpos, ggt(gd), xpos, ggb(gd))
+						Graph_Grf(gd, dest).DrawLine(System.Drawing.Pens.Black, xpos, ggb(gd), xpos, ggb(gd) + gYunit(gd))
+						Graph_Grf(gd, dest).DrawString(ytext, gFont(gd), System.Drawing.Brushes.Black, tInt, ggb(gd) + 2 * gYunit(gd))
+						Xpl_Old = tInt + gszf(gd).Width + gXunit(gd)
+					End If
 				End If
 			Next
 		ElseIf XFptr = 8 Then 'Ln(Ie)
@@ -541,6 +543,7 @@ Y_Found:
 					cPcsX = cPcsX + 1
 				Loop
 			End If
+			SColBr.Dispose()
 		End If
 
 		' make x-mean values for each x-parameter
@@ -588,6 +591,7 @@ Y_Found:
 					cPcsX = cPcsX + 1
 				Loop
 			End If
+			MColP.Dispose()
 		End If
 
 		'  join the measuring points
@@ -609,6 +613,7 @@ Y_Found:
 						cPcsX = cPcsX + 1
 					Loop
 				End If
+				ipen.Dispose()
 			End If
 		End If
 
@@ -645,6 +650,7 @@ Y_Found:
 					Graph_Grf(gd, dest).DrawLine(XColP, Xi - popsX, ypos - popsP, Xi + popsX, ypos + popsP)
 					Graph_Grf(gd, dest).DrawLine(XColP, Xi + popsX, ypos - popsP, Xi - popsX, ypos + popsP)
 				End If
+				XColP.Dispose()
 			End If
 		End If
 
