@@ -79,7 +79,7 @@ Friend Class K_LOAD
 		viewer = False
 		Dim CmdArs As String
 		For	Each CmdArs In My.Application.CommandLineArgs
-			StartupArgurments = StartupArgurments & CmdArs
+			StartupArgurments = StartupArgurments & " " & CmdArs
 		Next 
 		StartupArgurments = Trim(StartupArgurments)
 		If StartupArgurments <> "" Then
