@@ -109,12 +109,12 @@ Partial Class K_MAIN
                     Dim myProcess As Process
                     If System.IO.File.Exists(myPath & "Update_c.exe") Then
                         If registered = 1 Then
-                            myProcess = System.Diagnostics.Process.Start("Update_c.exe", "#TELTEFEN.exe")
+                            myProcess = System.Diagnostics.Process.Start(myPath & "Update_c.exe", "#TELTEFEN.exe")
                         Else
-                            myProcess = System.Diagnostics.Process.Start("Update_c.exe", "TELTEFEN.exe")
+                            myProcess = System.Diagnostics.Process.Start(myPath & "Update_c.exe", "TELTEFEN.exe")
                         End If
                     ElseIf File.Exists(myPath & "Update.exe") Then
-                        myProcess = System.Diagnostics.Process.Start("Update.exe", "TELTEFEN.exe")
+                        myProcess = System.Diagnostics.Process.Start(myPath & "Update.exe", "TELTEFEN.exe")
                     Else
                         MsgBox("'Update_c.exe' is missing !" & vbCrLf & vbCrLf & "please contact:  info@vendor.example", MsgBoxStyle.Exclamation)
                     End If
