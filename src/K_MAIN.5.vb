@@ -710,7 +710,7 @@ Partial Friend Class K_MAIN
 
             ' An out-of-range Proc_act falls back to the first procedure with show_Kmax set.
             fs = Kglobal.Proc_act
-            If fs < 0 Or fs > TestCnt Then
+            If fs < 0 Or fs >= TestCnt Then
                 For Cnt = 0 To 9
                     If Kproc(Cnt).show_Kmax Then
                         fs = Cnt
