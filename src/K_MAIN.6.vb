@@ -587,6 +587,7 @@ Partial Friend Class K_MAIN
                     ' Curve_Bmp(0). It then replaces Curve_Bmp(0), so the selection is drawn over
                     ' the current picture, and Curve_Grf(0) draws into this new bitmap.
                     m_Bitmap = New Bitmap(CuField.Width, CuField.Height)
+                    If Curve_Grf(0) IsNot Nothing Then Curve_Grf(0).Dispose()
                     Curve_Grf(0) = Graphics.FromImage(m_Bitmap)
                     Curve_Grf(0).Clear(Color.White)
                     If Curve_Bmp(0) IsNot Nothing Then Curve_Grf(0).DrawImage(Curve_Bmp(0), 0, 0)
@@ -602,6 +603,7 @@ Partial Friend Class K_MAIN
                     ' -- start CU-Field area --
                     m_Drawing = True
                     m_Bitmap = New Bitmap(CuField.Width, CuField.Height)
+                    If Curve_Grf(0) IsNot Nothing Then Curve_Grf(0).Dispose()
                     Curve_Grf(0) = Graphics.FromImage(m_Bitmap)
                     Curve_Grf(0).Clear(Color.White)
                     If Curve_Bmp(0) IsNot Nothing Then Curve_Grf(0).DrawImage(Curve_Bmp(0), 0, 0)
