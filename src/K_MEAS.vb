@@ -513,6 +513,8 @@ Friend Class K_MEAS
 
                         If K_COMM.comm = 1 Then
                             MeasStep = 14
+                        Else
+                            offset1 = offset1 * 5
                         End If
                     Else
                         cmdOffsetStart.Visible = True
@@ -538,6 +540,8 @@ Friend Class K_MEAS
                         lbOffset_note.ForeColor = K_GBL.black
                         lbOffset_note.BackColor = K_GBL.CaliW
                         MeasStep = 10
+                    Else
+                        offset2 = offset2 * 5
                     End If
 
                     ' *********************** GAIN A/D ************************
