@@ -171,6 +171,8 @@ Public Class K_OPEN
             For Each fInfo In allFiles.GetFiles()
                 If Not fInfo.Name.ToUpperInvariant Like fSpec.ToUpperInvariant Then Continue For
                 fRead = ""
+                file2open = Nothing
+                binRead = 0
                 ' Files under 64000 bytes take their product name from the first 40 raw bytes.
                 ' Larger files are listed only for K20 or 1m3, where the name is read as a
                 ' length-prefixed string. Larger legacy files are never listed.
@@ -336,6 +338,7 @@ Public Class K_OPEN
                 Exit Sub
             End If
         Catch ex As Exception
+            MsgBox("cannot open: " & vbNewLine & tmpPathFile & vbNewLine & ex.Message, MsgBoxStyle.Information)
 
         End Try
     End Sub
