@@ -519,9 +519,9 @@ Friend Class K_PART
 		
 		If Lgas.Visible = True Then
 			' Focus goes to the first visible input. Type 5 has no fuel field.
-			Lgas.Focus()
+			Me.ActiveControl = Lgas
 		ElseIf LO2.Visible = True Then 
-			LO2.Focus()
+			Me.ActiveControl = LO2
 		End If
 		
 	End Sub
