@@ -263,9 +263,9 @@ Friend Class K_PROC
 		Read_Fields(fx)
 
     If Not Check_Fields(fx) Then Exit Sub
-    ' The baseline is reset after the dialog whatever its result, so the changes no longer count
+    ' The baseline is reset only after a completed save, so the changes no longer count
     ' as unsaved.
-    K_FILE.ProcFile_Save_Dialog(K_USER.ProcFile)
+    If Not K_FILE.ProcFile_Save_Dialog(K_USER.ProcFile) Then Exit Sub
 		K_FILE.Copy_newDef_to_tmpDef()
 		Setup_cboProc(fx)
 
@@ -458,7 +458,7 @@ Friend Class K_PROC
     Check_Different = False
 
     ' All ten procedures are compared, not only the one shown. The loop stops at the first
-    ' difference. Conc is not among the compared fields.
+    ' difference.
     For i = 0 To 9
 
       If K_FILE.tmpDef(i).Name.Trim <> K_FILE.newDef(i).Name.Trim Then Check_Different = True
@@ -470,6 +470,7 @@ Friend Class K_PROC
       If K_FILE.tmpDef(i).Pm_NI <> K_FILE.newDef(i).Pm_NI Then Check_Different = True
       '
       If K_FILE.tmpDef(i).ConcType <> K_FILE.newDef(i).ConcType Then Check_Different = True
+      If K_FILE.tmpDef(i).Conc <> K_FILE.newDef(i).Conc Then Check_Different = True
       If K_FILE.tmpDef(i).Inertgas.Trim <> K_FILE.newDef(i).Inertgas.Trim Then Check_Different = True
       '
       If K_FILE.tmpDef(i).XParName.Trim <> K_FILE.newDef(i).XParName.Trim Then Check_Different = True
