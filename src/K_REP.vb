@@ -682,14 +682,12 @@ Friend Class K_REP
                         dummy_var = Len(a) + 1
                         .Select(temp_pt, dummy_var)
                         .SelectedText = ""
-                        temp_pt = temp_pt + 1
                     Else
                         ' Removes everything from the "§" through the last character of "§END".
                         ' For example, st_line 100 and "§END" found at 140 give st_aft 143, and 44
                         ' characters are deleted.
                         .Select(st_line, 1 + st_aft - st_line)
                         .SelectedText = ""
-                        temp_pt = temp_pt + 1
                     End If
 
                 Else
@@ -1617,7 +1615,7 @@ Friend Class K_REP
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
