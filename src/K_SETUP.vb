@@ -112,6 +112,10 @@ Friend Class K_SETUP
 			MsgBox("first setup by  ...  ?" & vbCrLf & "2 characters only", MsgBoxStyle.Information, "check")
 			Exit Sub
 		End If
+		If Asc(Strings.Left(NName, 1)) > 99 Or Asc(Strings.Right(NName, 1)) > 99 Then
+			MsgBox("first setup by  ...  ?", MsgBoxStyle.Information, "check")
+			Exit Sub
+		End If
 		If IsDate(txtDate_setup.Text) Then
 			NDate = VB6.Format(CDate(txtDate_setup.Text), "ddmmyy")
 			' On Error Resume Next would otherwise let a failing CDate pass silently.
@@ -130,6 +134,10 @@ Friend Class K_SETUP
 		End If
 		If Len(SName) > 2 Then
 			MsgBox("checked by  ...  ?" & vbCrLf & "2 characters only", MsgBoxStyle.Information, "check")
+			Exit Sub
+		End If
+		If Asc(Strings.Left(SName, 1)) > 99 Or Asc(Strings.Right(SName, 1)) > 99 Then
+			MsgBox("checked by  ...  ?", MsgBoxStyle.Information, "check")
 			Exit Sub
 		End If
 		If IsDate(txtDate_check.Text) Then
