@@ -563,11 +563,14 @@ Module K_SUBS
             Dim brush As New LinearGradientBrush(rect, _
                           gradientBegin, gradientEnd, LinearGradientMode.Vertical)
             grafik.FillRectangle(brush, rect)
+            brush.Dispose()
         Else
             Dim brush As New LinearGradientBrush(rect, _
                           gradientEnd, gradientBegin, LinearGradientMode.Vertical)
             grafik.FillRectangle(brush, rect)
+            brush.Dispose()
         End If
+        grafik.Dispose()
 
         myPanel.BackgroundImage = imageBmp
 
@@ -652,7 +655,10 @@ Module K_SUBS
 
     Public Function Convert_IE_to_IEmantissa(ByVal IE As String) As Short
         Dim retv As Short
-        retv = GetShort(IE)
+        Try
+            retv = Convert.ToInt16(GetSingle(IE))
+        Catch ex As Exception
+        End Try
         Return retv
     End Function
 
