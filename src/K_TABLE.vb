@@ -138,7 +138,8 @@ Module K_TABLE
             For tt = 1 To Kglobal.TestCnt
                 If Ktests(tt).Proc_No = fs And Ktests(tt).valid Then Add_test_row(tt)
             Next
-            .FirstDisplayedScrollingRowIndex = first
+            If first >= .Rows.Count Then first = .Rows.Count - 1
+            If first >= 0 Then .FirstDisplayedScrollingRowIndex = first
             .ResumeLayout()
         End With
 
