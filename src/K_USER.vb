@@ -193,6 +193,9 @@ Module K_USER
 
         Try
             'Create File or Overwrite  (open, expand file)
+            If System.IO.File.Exists(sFile) AndAlso (System.IO.File.GetAttributes(sFile) And FileAttributes.ReadOnly) <> 0 Then
+                System.IO.File.SetAttributes(sFile, System.IO.File.GetAttributes(sFile) And Not FileAttributes.ReadOnly)
+            End If
             fms = New FileStream(sFile, FileMode.OpenOrCreate)  'open io file
             ms = New MemoryStream(USER_length)     'open memory file length=fix for UserFile
             w = New BinaryWriter(ms)
@@ -299,10 +302,6 @@ Module K_USER
             Next
             ms.Position = 0
             w.Write(usrChecksum)
-
-            If System.IO.File.GetAttributes(sFile) = FileAttributes.ReadOnly Then
-                System.IO.File.SetAttributes(sFile, FileAttributes.Normal)
-            End If
 
             '------------------------------
             ms.WriteTo(fms)  'next i/o
@@ -505,7 +504,7 @@ Module K_USER
             If myString Is Nothing Then myString = ""
             ms.Position = position
             If myString.Length > maxlen Then
-                w.Write(myString.Substring(0, maxlen - 1))
+                w.Write(myString.Substring(0, maxlen))
             Else
                 w.Write(myString)
             End If
@@ -608,7 +607,7 @@ Module K_USER
                 IO.File.Delete(sFile)
             End If
 
-            If sWarningKey = "" Then USER_Read_OldFile = False
+            USER_Read_OldFile = (sWarningKey <> "")
 
             Default_AccessRights()
             Clear_all_users()
@@ -618,6 +617,7 @@ Module K_USER
 
         Catch ex As Exception
             USER_Read_OldFile = False
+            If iFile > 0 Then FileClose(iFile)
             MsgBox("USER_Read_TELTEFEN.USR" + vbNewLine + vbNewLine + ex.ToString, MsgBoxStyle.Exclamation)
         End Try
     End Function
@@ -745,6 +745,7 @@ Module K_USER
 
         Catch ex As Exception
             USER_Read_VeryOldFile = False
+            If iFile > 0 Then FileClose(iFile)
             MsgBox("USER_Read_KSEPDEF.USR" + vbNewLine + vbNewLine + ex.ToString, MsgBoxStyle.Exclamation)
         End Try
     End Function
