@@ -29,7 +29,7 @@ Public Class ReportTests
                    Shipped_Mask()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
                    Dim other As String = UI.New_Folder()
-                   File.WriteAllText(other & "Other.rtf", File.ReadAllText(myPath & "TELTEFEN7_E.RTF").Replace("TELTEFEN test report", "Other mask report"))
+                   File.WriteAllText(other & "Other.rtf", File.ReadAllText(myPath & "TELTEFEN7_E.RTF").Replace("TELTEFEN test report", "Other mask report").Replace("\'a7PMAX Pmax:", "\'a7PMAX #RPMAX Pmax:"))
                    UI.Answer_FileDialog(main.OpenFileDialog, other.TrimEnd("\"c) & "/Other.rtf")
                    main.MnuMaskSelect.PerformClick()
                    Dim front As String = "", status As String = ""
@@ -40,6 +40,7 @@ Public Class ReportTests
                    Assert.Equal("Other.rtf", RepFile)
                    Assert.Equal(other.TrimEnd("\"c) & "/", RepPath)
                    Assert.Contains("Other mask report", front)
+                   Assert.DoesNotContain("RPMAX", front)    ' a placeholder right after a shown block's token
                    Assert.Equal("   Other.rtf   ", status)
                End Sub)
     End Sub

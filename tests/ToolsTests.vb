@@ -5,7 +5,7 @@ Public Class ToolsTests
         UI.Run(Sub()
                    Device.Main_Window()
                    Dim main As K_MAIN = Global.TELTEFEN.My.MyProject.Forms.K_MAIN
-                   Dim pmax As String = "", kmax As String = ""
+                   Dim pmax As String = "", kmax As String = "", order As String = ""
                    UI.WhenShown(Of E_ESTIM)(Sub(f)
                                                 f.Txt_IEL.Text = "100"
                                                 f.Txt_IEH.Text = "1000"
@@ -20,13 +20,20 @@ Public Class ToolsTests
                                                 f.Txt_IEH.Text = "20000"
                                                 UI.Answer_MsgBox(DialogResult.OK)
                                                 f.cmdCalculate.PerformClick()
+                                                order = UI.Last_MsgBox
+                                                f.Txt_IEH.Text = "100"
+                                                UI.Answer_MsgBox(DialogResult.OK)
+                                                f.cmdCalculate.PerformClick()
+                                                pmax &= "/" & f.result_Pmax.Text
                                                 f.Close()
                                             End Sub)
                    main.MnuExtrapol.PerformClick()
                    Global.TELTEFEN.My.MyProject.Forms.E_ESTIM = Nothing    ' disposed here, not by the finalizer after the run
-                   Assert.Equal((10.0).ToString("##0.0"), pmax)
+                   Assert.Equal((10.0).ToString("##0.0") & "/", pmax)
                    Assert.Equal("200", kmax)
-                   Assert.Contains("IE maximum, measured  >  extrapolated to  IE", UI.Last_MsgBox)
+                   Assert.Contains("IE maximum, measured  >  extrapolated to  IE", order)
+                   ' equal measured energies
+                   Assert.Contains("IE minimum, measured  >=  IE maximum, measured", UI.Last_MsgBox)
                End Sub)
     End Sub
 
@@ -201,6 +208,15 @@ Public Class ToolsTests
                    Assert.Equal(120, Kproc(fs).tvSet)
                    Assert.Equal("moisture", Kproc(fs).XParName.Trim)
                    Assert.Equal("Ad", Kprhead.username.Trim)
+                   ' the concentration alone changed
+                   UI.WhenShown(Of K_PROC)(Sub(f)
+                                               f.cbogm3.Text = "250"
+                                               f.cmdOK.PerformClick()
+                                           End Sub)
+                   main.MnuProcedures_current.PerformClick()
+                   Global.TELTEFEN.My.MyProject.Forms.K_PROC = Nothing
+                   Assert.True(K7_File_Read(DefPath & "Procedures.K20"))
+                   Assert.Equal(250, Kproc(fs).Conc)
                End Sub)
     End Sub
 
