@@ -137,7 +137,7 @@ Friend Class K_LOAD
 					myUser.username = "---"
 					myUser.signature = "---"
 					myUser.password = ""
-					myUser.power = 10
+					myUser.power = power.pViewer
 				Else
 					Call User_management()
 				End If
@@ -195,7 +195,7 @@ Friend Class K_LOAD
 		
 		For ii = 1 To 9
 			Call Setup_UserStatus(ii)
-			If allUser(ii).status = 10 Or allUser(ii).status = 20 Then
+			If allUser(ii).status = cUserNew Or allUser(ii).status = cUserActive Then
 				If first_active = 0 Then
 					first_active = ii
 				End If
@@ -210,7 +210,7 @@ Friend Class K_LOAD
 			txtUser.Text = ""
 			txtPassword.Text = ""
 			chkAutomatic.Checked = allUser(usrLogin).automatic
-		ElseIf (allUser(usrLogin).status <> 10) And (allUser(usrLogin).status <> 20) Then
+		ElseIf (allUser(usrLogin).status <> cUserNew) And (allUser(usrLogin).status <> cUserActive) Then
 			usrLogin = first_active
 			txtUser.Text = ""
 			txtPassword.Text = ""
@@ -225,7 +225,7 @@ Friend Class K_LOAD
 		
 		Check_User()
 		
-		If myUser.power = 50 Then
+		If myUser.power = power.pSetup Then
 			K_SETT.ShowDialog()
 			Check_User()
 			
@@ -236,7 +236,7 @@ Friend Class K_LOAD
 			pnlUsers.Visible = True
 			pnlUsers.BringToFront()
 			
-			If myUser.power = 50 Then
+			If myUser.power = power.pSetup Then
 				chkAutomatic.Visible = False
 				txtUser.Text = myUser.username
 				txtPassword.Text = myUser.password
@@ -249,7 +249,7 @@ Friend Class K_LOAD
 				txtUser.Focus()
 			End If
 			
-		ElseIf myUser.automatic And (myUser.status = 20) Then
+		ElseIf myUser.automatic And (myUser.status = cUserActive) Then
 			Autostart = True
 			StartCnt = 3000
 			lbCnt.Text = CStr(CInt(StartCnt / 50))
@@ -311,7 +311,7 @@ Friend Class K_LOAD
 		ElseIf Not Check_Password(nPassword) Then
 			txtPassword.Text = ""
 			txtPassword.Focus()
-		ElseIf myUser.power = 50 Then
+		ElseIf myUser.power = power.pSetup Then
 			
 			TimerLoad.Enabled = False
 			
@@ -409,7 +409,7 @@ Friend Class K_LOAD
 		
 		If Not loaded Then
 			Exit Sub
-		ElseIf myUser.power = 50 Then
+		ElseIf myUser.power = power.pSetup Then
 			Exit Sub
 		ElseIf show_about Then
 			Me.Close()
@@ -436,7 +436,7 @@ Friend Class K_LOAD
             End If
         End If
 
-        If myUser.power = 10 Then
+        If myUser.power = power.pViewer Then
             commState = 1
             do_start = True
             Me.Close()
@@ -475,8 +475,8 @@ Friend Class K_LOAD
 		
 		On Error Resume Next
 		
-		If allUser(ii).power = 50 Then
-			allUser(ii).status = 20
+		If allUser(ii).power = power.pSetup Then
+			allUser(ii).status = cUserActive
 			Exit Sub
 		End If
 		
@@ -487,7 +487,7 @@ Friend Class K_LOAD
 		If allUser(ii).signature = "" Then
 			valid = False
 		End If
-		If allUser(ii).power < 15 Then
+		If allUser(ii).power < power.pOperator Then
 			valid = False
 		End If
 		If Not valid Then
@@ -496,15 +496,15 @@ Friend Class K_LOAD
 		End If
 		
 		If allUser(ii).password.Length < 4 Then
-			allUser(ii).status = 10
+			allUser(ii).status = cUserNew
 			Exit Sub
 		End If
 		If Not allUser(ii).activated Then
-			allUser(ii).status = 30
+			allUser(ii).status = cUserInactive
 			Exit Sub
 		End If
 		If allUser(ii).activated Then
-			allUser(ii).status = 20
+			allUser(ii).status = cUserActive
 		End If
 		
 	End Sub
@@ -535,15 +535,15 @@ Friend Class K_LOAD
 				USER_modified = True
 			End If
 			Call allUser_copy_to_myUser(usrLogin)
-			If myUser.power = 50 Then
+			If myUser.power = power.pSetup Then
 				Check_Username = True
 			Else
 				Select Case myUser.status
-					Case 20
+					Case cUserActive
 						Check_Username = True
-					Case 10
+					Case cUserNew
 						If myUser.activated Then
-							myUser.status = 11
+							myUser.status = cUserNewPassword
 							lbNote.Text = "Please enter a new password ... "
 							lbNote.Visible = True
 							Check_Username = True
@@ -551,11 +551,11 @@ Friend Class K_LOAD
 							lbNote.Text = "User deactivated !   Ask the administrator ..."
 							lbNote.Visible = True
 						End If
-					Case 11
+					Case cUserNewPassword
 						Check_Username = True
-					Case 12
+					Case cUserConfirmPassword
 						Check_Username = True
-					Case 30
+					Case cUserInactive
 						lbNote.Text = "User deactivated !   Ask the administrator ..."
 						lbNote.Visible = True
 				End Select
@@ -584,31 +584,31 @@ Friend Class K_LOAD
 		ElseIf 14 < password.Length Then
 			lbNote.Text = "Maximum length of password  =  14 characters ! "
 			lbNote.Visible = True
-		ElseIf myUser.status = 11 Then
-			myUser.status = 12
+		ElseIf myUser.status = cUserNewPassword Then
+			myUser.status = cUserConfirmPassword
 			myUser.password = password
-			allUser(usrLogin).status = 12
+			allUser(usrLogin).status = cUserConfirmPassword
 			allUser(usrLogin).password = password
 			lbNote.Text = "Please confirm the new password ... "
 			lbNote.Visible = True
-		ElseIf myUser.status = 12 Then
+		ElseIf myUser.status = cUserConfirmPassword Then
 			If (myUser.password = password) Or myUser.password.ToUpperInvariant = password.ToUpperInvariant Then
-				myUser.status = 20
-				allUser(usrLogin).status = 20
+				myUser.status = cUserActive
+				allUser(usrLogin).status = cUserActive
 				allUser(usrLogin).password = password
 				USER_modified = True
 				Check_Password = True
 			Else
 				lbNote.Text = "Passwords are different !   Please enter a new password ... "
 				lbNote.Visible = True
-				myUser.status = 11
+				myUser.status = cUserNewPassword
 				myUser.password = ""
-				allUser(usrLogin).status = 11
+				allUser(usrLogin).status = cUserNewPassword
 				allUser(usrLogin).password = ""
 			End If
-		ElseIf (myUser.status = 20) And ((password = myUser.password) Or password.ToUpperInvariant = myUser.password.ToUpperInvariant) Then
+		ElseIf (myUser.status = cUserActive) And ((password = myUser.password) Or password.ToUpperInvariant = myUser.password.ToUpperInvariant) Then
 			Check_Password = True
-		ElseIf myUser.status = 20 Then
+		ElseIf myUser.status = cUserActive Then
 			lbNote.Text = "Password ?"
 			lbNote.Visible = True
 		End If
@@ -1378,7 +1378,7 @@ Friend Class K_LOAD
 		
 		For ii = 1 To 9
 			Call Setup_UserStatus(ii)
-			If (allUser(ii).status = 10) Or (allUser(ii).status = 20) Then
+			If (allUser(ii).status = cUserNew) Or (allUser(ii).status = cUserActive) Then
 				found = True
 			End If
 		Next ii
