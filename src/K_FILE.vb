@@ -468,17 +468,17 @@ Module K_FILE
                     .password = Read_String(myPos + 96)
                     .username = Read_String(myPos + 128)
                     .signature = Read_String(myPos + 192)
-                    ' Slots with no name or no signature, and spare slots (status cSpare, 20)
-                    ' without a password, are set to inactive: status 30, no audit, power 0. The
-                    ' stored values are replaced on the next write.
+                    ' Slots with no name or no signature, and active slots without a password,
+                    ' are set to inactive: no audit, power 0. The stored values are replaced on the
+                    ' next write.
                     If .username = "" Or .signature = "" Then
                         .activated = False
-                        .status = 30
+                        .status = cUserInactive
                         .audit = False
                         .power = 0
-                    ElseIf .password = "" And .status = cSpare Then
+                    ElseIf .password = "" And .status = cUserActive Then
                         .activated = False
-                        .status = 30
+                        .status = cUserInactive
                         .audit = False
                         .power = 0
                     End If
@@ -1479,9 +1479,9 @@ Module K_FILE
     ''' </summary>
     Function KeyFile_Write(ByVal do_copy As Boolean) As Boolean
         'only if not technician
-        If K_USER.myUser.power = cComment Then
-            ' A user whose power equals cComment (the number 10) never writes the keyfile. The
-            ' call still reports success, so callers carry on as if it had been saved.
+        If K_USER.myUser.power = power.pViewer Then
+            ' A viewer never writes the keyfile. The call still reports success, so callers
+            ' carry on as if it had been saved.
             KeyFile_Write = True
             Exit Function
         End If
@@ -1504,7 +1504,7 @@ Module K_FILE
         Dim ix As Integer
 
         'only if not technician
-        If K_USER.myUser.power = cComment Then Return (True)
+        If K_USER.myUser.power = power.pViewer Then Return (True)
 
         Err.Clear()
         KeyFile_Update = False
@@ -1798,7 +1798,7 @@ Module K_FILE
         Dim ix As Integer
 
         'just do not write, if keyfile
-        If myUser.power = cComment Then Return (True)
+        If myUser.power = power.pViewer Then Return (True)
 
         Err.Clear()
         K7_File_Write = False

@@ -187,7 +187,7 @@ Module K_USER
         Dim iPointer As Integer
         Dim i As Long
 
-        If myUser.power = cUserNew Then Exit Sub
+        If myUser.power = power.pViewer Then Exit Sub
         Dim sFile As String = myPath + "USER.dat"
         fms = Nothing : ms = Nothing : w = Nothing
 
