@@ -8,7 +8,7 @@ Friend Partial Class K_COM
 	
 	Dim prev_psw As Short
 	Dim TestStep As Integer
-	Dim RndNum, prevRndNum As Short
+	Dim RndNum As Short
 	Dim ReadCycles, WriteCycles As Integer
 	Dim Rcom, Wcom, Rfail As Integer
 	
@@ -109,7 +109,6 @@ Friend Partial Class K_COM
                     ' is idle.
                     TestStep = 1
                 Case 1
-                    prevRndNum = RndNum
                     ' Rnd() is in [0,1), so the value lies between -32765 and 32765 and fits a
                     ' Short; 0.5 gives 0.
                     RndNum = CShort(65530 * Rnd() - 32765)
