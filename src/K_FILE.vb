@@ -1262,7 +1262,6 @@ Module K_FILE
         Dim caller_DefPathFile As String = K_GBL.DefPathFile
         Dim caller_File_1 As String = Kinfo(1)
         Dim caller_File_2 As String = Kinfo(2)
-        Dim caller_saved_as As Boolean = Kglobal.saved_as
         Dim caller_Kglobal As Kglobal_RecordType = Kglobal
         Dim caller_Kuser() As Kuser_Record = CType(Kuser.Clone(), Kuser_Record())
         Dim ee As String = ""
@@ -1435,7 +1434,6 @@ Module K_FILE
                             DefFile = caller_DefFile
                             DefPath = caller_DefPath
                             K_GBL.DefPathFile = caller_DefPathFile
-                            Kglobal.saved_as = caller_saved_as
                             Kinfo(1) = caller_File_1
                             Kinfo(2) = caller_File_2
                             Kglobal = caller_Kglobal
