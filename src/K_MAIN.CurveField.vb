@@ -219,7 +219,7 @@ Partial Friend Class K_MAIN
 
                     KeyFile_Update(False, False, False, False, False, False, 0, ti, True)
 
-                ElseIf view = 1 And Ktests(ti).Evaluation = 3 Then
+                ElseIf view = 1 And Ktests(ti).Evaluation = 3 And tz_max > tz_min Then
                     'valid zoom for Pos.max. dP/dt
 
                     dPdt = 1000.0 * (Ty_max - Ty_min) / (tz_max - tz_min)

@@ -68,6 +68,9 @@ Public Class EvaluationTests
                    Assert.Equal(dPdt, Ktests(ti).dPdt, 0)
                    ' the tangent reaches 0 bar where the time is taken from the ignition
                    Assert.Equal(t2 - Ktests(ti).tz - 1000 * p2 / dPdt, Ktests(ti).t2, 1)
+                   ' a click without a drag spans no time and leaves dP/dt as it was
+                   Drag(main.CuField, x2, y2, x2, y2)
+                   Assert.Equal(dPdt, Ktests(ti).dPdt, 0)
                End Sub)
     End Sub
 
