@@ -258,6 +258,7 @@ Partial Friend Class K_MAIN
             End If
 
         Catch ex As Exception
+            FormLoaded = True
             Exit Sub
         End Try
 
